@@ -1,0 +1,57 @@
+Partial Class frmItems
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtDesc As System.Windows.Forms.TextBox
+    Friend WithEvents txtAmt As System.Windows.Forms.TextBox
+    Friend WithEvents cboPeriod As System.Windows.Forms.ComboBox
+    Friend WithEvents nudRepeat As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudStartMonth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cboDaysPerWeek As System.Windows.Forms.ComboBox
+    Friend WithEvents dgv1 As System.Windows.Forms.DataGridView
+    Friend WithEvents btnAddNew As System.Windows.Forms.Button
+    Friend WithEvents btnUpdate As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents btnClear As System.Windows.Forms.Button
+    Friend WithEvents btnShow As System.Windows.Forms.Button
+    Friend WithEvents btnInsert As System.Windows.Forms.Button
+    Friend WithEvents sfd1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents OFD1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents gbMonths As System.Windows.Forms.GroupBox
+    Friend WithEvents lblMonth1 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth12 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt12 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth11 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt11 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth10 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt10 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth9 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt9 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth8 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt8 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth7 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt7 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth6 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt6 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth5 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt5 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth4 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt4 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth3 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt3 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMonth2 As System.Windows.Forms.Label
+    Friend WithEvents txtAmt2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents nudEndMonth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents SetDefaultsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetDefaultFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetDefaultColorsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
