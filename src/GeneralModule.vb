@@ -40,6 +40,8 @@ Module GeneralModule
     Public glbDefaultFolder As String = ""
     Public glbLastFileName As String = ""
     Public glbCalendarType As String = "1"
+    Public glbOldFontSize As Single
+    Public glbNewFontSize As Single
     Public glbProductCode As String = "SB"
     Public glbMonthNamesG() As String = {"Jan", "Feb", "Mar", "Apr", "May", "Jun", "Jul", "Aug", "Sep", "Oct", "Nov", "Dec"}
     Public glbMonthWeeks(12, 6) As String

@@ -1,0 +1,14 @@
+#!/usr/bin/env bash
+# Builds the program and its tests, then runs every test under Xvfb with a time limit, with
+# settings kept in a HOME of the run's own.
+set -eu
+cd "$(dirname "$0")"
+dotnet build -nologo -v q SimpleBudget.Tests.vbproj
+runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
+export HOME=$(mktemp -d) MONO_IOMAP=all LANG=C.UTF-8
+cd bin/Debug/net48
+set +e
+timeout 1500 xvfb-run -a -s "-screen 0 1400x1000x24" mono "$runner" SimpleBudget.Tests.exe -noshadow -parallel none | tee /tmp/sbtests.log
+rc=${PIPESTATUS[0]}
+grep -o "Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*" /tmp/sbtests.log | awk -F'[:,] *' '{print $2-$4-$6 " passed, " $4+$6 " failed"}'
+exit $rc
