@@ -7,8 +7,9 @@ dotnet build -nologo -v q SimpleBudget.Tests.vbproj
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 export HOME=$(mktemp -d) MONO_IOMAP=all LANG=C.UTF-8
 cd bin/Debug/net48
+log=$(mktemp)
 set +e
-timeout 1500 xvfb-run -a -s "-screen 0 1400x1000x24" mono "$runner" SimpleBudget.Tests.exe -noshadow -parallel none | tee /tmp/sbtests.log
+timeout 1500 xvfb-run -a -s "-screen 0 1400x1000x24" mono "$runner" SimpleBudget.Tests.exe -noshadow -parallel none | tee "$log"
 rc=${PIPESTATUS[0]}
-grep -o "Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*" /tmp/sbtests.log | awk -F'[:,] *' '{print $2-$4-$6 " passed, " $4+$6 " failed"}'
+grep -o "Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*" "$log" | awk -F'[:,] *' '{print $2-$4-$6 " passed, " $4+$6 " failed"}'
 exit $rc
