@@ -1,11 +1,15 @@
-''' <summary>The start, registration, shortcut and about jobs of the main window.</summary>
+''' <summary>The start, first-start seeding, registration, shortcut, about and help jobs of the main window.</summary>
 Public Class StartTests
 
     <Fact>
-    Public Sub NewBudgetAtStartIsBudgetCfgInDefaultFolder()
+    Public Sub FirstStartSeedsStorageAndNewBudgetIsBudgetCfgInDefaultFolder()
+        Dim strStorage As String = Path.Combine(StorageRoot, "SimpleBudget")
+        If Directory.Exists(strStorage) Then Directory.Delete(strStorage, True)
         Using a As New Answerer
             a.Reply("open an existing budget", "No")
             Dim f As frmItems = StartItems(a)
+            Assert.True(File.Exists(Path.Combine(strStorage, "Data", "SimpleBudget.chm")))
+            Assert.Equal(StorageRoot & "\SimpleBudget\FileStorage", glbDefaultFolder)
             Assert.Equal(glbDefaultFolder & "\Budget.cfg", f.txtFile.Text)
             Assert.Empty(a.Unexpected)
             f.Close()
@@ -16,7 +20,7 @@ Public Class StartTests
         Using a As New Answerer
             a.Reply("open an existing budget", "No")
             a.OnForm(Of frmRegistration)(Sub(r)
-                                             Console.WriteLine("Key shown: " & (r.txtAccessKey.Text <> ""))
+                                             Console.WriteLine("Key shown: " & r.txtAccessKey.Text)
                                              r.txtKey.Text = "wrong"
                                              r.btnOK.PerformClick()
                                          End Sub)
@@ -30,8 +34,33 @@ Public Class StartTests
     Public Sub WrongRegistrationKeyEndsProgram()
         Dim intExit As Integer
         Dim strOut As String = RunChild("StartTests.WrongRegistrationKey", intExit)
-        Assert.Contains("Key shown: True", strOut)
+        Assert.Matches("Key shown: \w{4}-\w{4}-\w{4}-\w{4}", strOut)
         Assert.Contains("Access key was incorrect. Program is closing", strOut)
         Assert.DoesNotContain("Scenario returned", strOut)
+    End Sub
+
+    <Fact>
+    Public Sub ShortcutAboutAndHelpFromTheMenus()
+        Dim strDesktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Dim strViewed As String = Path.Combine(StorageRoot, "viewed.txt")
+        Dim strViewer As String = Path.Combine(StorageRoot, "viewer.sh")
+        File.WriteAllText(strViewer, "#!/bin/sh" & vbLf & "echo ""$@"" > " & strViewed & vbLf)
+        Process.Start("chmod", "+x " & strViewer).WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", strViewer)
+        Using a As New Answerer
+            a.Reply("open an existing budget", "No")
+            a.Reply("Written by", "OK")
+            Dim f As frmItems = StartItems(a)
+            f.CreateDesktopIconToolStripMenuItem.PerformClick()
+            f.AboutToolStripMenuItem.PerformClick()
+            f.HelpToolStripMenuItem.PerformClick()
+            WaitFor(Function() File.Exists(strViewed))
+            Assert.Contains("file:///" & Application.ExecutablePath.TrimStart("/"c), File.ReadAllText(Path.Combine(strDesktop, "SimpleBudget.url")))
+            Assert.Equal(2, a.Seen.Count)
+            Assert.Empty(a.Unexpected)
+            Dim strChm As String = File.ReadAllText(strViewed).Trim
+            Assert.True(File.Exists(strChm), strChm)
+            f.Close()
+        End Using
     End Sub
 End Class
