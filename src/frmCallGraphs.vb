@@ -229,12 +229,12 @@ Public Class frmCallGraphs
         For i = 0 To 11
             Headings(i) = PassHeadings(i)
         Next
-        ' Maps each heading to its index in glbMonthNamesG so actuals line up with the budget's
-        ' month order; a heading with no match keeps index 0.
+        ' Maps each heading to its column in the calendar's month order, the order of the actual
+        ' totals, so actuals line up with the budget's months; a heading with no match keeps index 0.
         Try
             For i = 0 To 11
                 For j = 0 To 11
-                    If Headings(i) = glbMonthNamesG(j) Then
+                    If Headings(i) = Return_Month_Names(glbCalendarType)(j) Then
                         MonthSeq(i) = j
                         Exit For
                     End If
