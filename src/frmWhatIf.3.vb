@@ -158,8 +158,7 @@ Partial Public Class frmWhatIf
     End Sub
 
     ''' <summary>
-    ''' Adds one grid value to the month boxes and to glbBSMthVal or glbBIMthVal. PassMth is 0
-    ''' based, so 0 is month 1.
+    ''' Adds one grid value to the month boxes. PassMth is 0 based, so 0 is month 1.
     ''' </summary>
     Private Sub Totals(ByVal passType As String,
                       ByVal PassMth As Integer,
@@ -205,13 +204,6 @@ Partial Public Class frmWhatIf
                     MsgBox("Month is incorrect value. Value = " & PassMth.ToString)
             End Select
 
-
-            ' Any type other than "Spend" counts as income, both here and in CalcMonthTotals.
-            If passType = "Spend" Then
-                glbBSMthVal(PassMth) += passValue
-            Else
-                glbBIMthVal(PassMth) += passValue
-            End If
         Catch ex As Exception
             MsgBox("Totals Error")
         End Try

@@ -297,6 +297,7 @@ Partial Public Class frmWhatIf
         CalculateTotals(dgv1)
 
         blnCalculate = False
+        blnChangedFigures = False
 
     End Sub
 

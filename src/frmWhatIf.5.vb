@@ -23,7 +23,7 @@ Partial Public Class frmWhatIf
                 If blnChangedFigures = True Then ' If changed figures and change Go To year
                     ' Going back reloads the stored grid for that year. Edits in the current grid
                     ' are discarded.
-                    If intValue < CInt(strOldGoTo) Then ' Go back to past year
+                    If intValue < CInt(txtCurrentYear.Text) Then ' Go back to past year
                         MsgBox("Going back to a prior year. The changes you have made to this worksheet will not be applied")
                         txtCurrentYear.Text = txtGoToYear.Text
                         CopyDGVToAnother(SingleYear(intValue), dgv1)
@@ -89,7 +89,7 @@ Partial Public Class frmWhatIf
                                 Exit For
                             End If
                         Next intCurrentYear
-                        If intCurrentYear = 30 Then
+                        If intCurrentYear = 31 Then
                             MsgBox("More than 30 entries exist where 30 is the maximum. Please press the restart button")
                             Exit Sub
                         End If
@@ -97,13 +97,12 @@ Partial Public Class frmWhatIf
                         PBar1.Maximum = CInt(txtGoToYear.Text)
                         PBar1.Value = 0
                         ' Year 1 has no earlier year to resume from. Otherwise the last matching
-                        ' year is reloaded and recalculated as the base.
+                        ' year is reloaded as the base.
                         If intCurrentYear - 1 <> 0 Then
                             CopyDGVToAnother(SingleYear(intCurrentYear - 1), dgv1)
                             If chkOpBal.Checked = True Then
                                 txtStartBalance.Text = FormatCellZero(intProgBal(intCurrentYear - 1))
                             End If
-                            RecalculateDGV1()
                             ZeroAllTotals()
                             CalculateTotals(dgv1)
                         End If
