@@ -14,30 +14,29 @@ Public Module WhatIfUI
 
     ''' <summary>
     ''' Opens the budget from the main window, clicks Show Monthly Information and then What If?,
-    ''' runs work on the What If screen, and closes all. Dialogs are answered by answers.
+    ''' runs work on the What If screen, and closes all. Dialogs are answered by answers, which
+    ''' must then hold no unexpected message.
     ''' </summary>
-    Public Sub OnWhatIf(answers As Answerer, work As Action(Of frmWhatIf), Optional budget As String = HomeBudget)
+    Public Sub OnWhatIf(answers As Answerer, work As Action(Of frmWhatIf))
         Dim strName As String = "whatif" & Guid.NewGuid.ToString("N")
         Dim strPlain As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath, strName)).FullName, "plain.txt")
         ' The program takes the folder from a path written with backslashes, as on Windows.
         Dim strCfg As String = Path.GetTempPath.TrimEnd("/"c) & "\" & strName & "\Home.cfg"
-        File.WriteAllText(strPlain, budget)
+        File.WriteAllText(strPlain, HomeBudget)
         Encrypt(strPlain, strCfg)
         File.Delete(strPlain)
         Dim err As Exception = Nothing
-        Dim rules As Answerer = answers
-        rules.Reply("open an existing budget", "Yes").PickFile(strCfg)
-        ' Each screen is worked from its own message loop, so that the dialogs it opens are answered.
+        answers.Reply("open an existing budget", "Yes").PickFile(strCfg)
         Dim shown As New List(Of Form)
         ' Each screen is worked from its own message loop, so that the dialogs it opens are answered.
-        rules.OnForm(Of frmMonthly)(Sub(m)
+        answers.OnForm(Of frmMonthly)(Sub(m)
                                         shown.Add(m)
                                         m.BeginInvoke(Sub()
                                                           m.btnWhatIf.PerformClick()
                                                           m.Close()
                                                       End Sub)
                                     End Sub)
-        rules.OnForm(Of frmWhatIf)(Sub(w)
+        answers.OnForm(Of frmWhatIf)(Sub(w)
                                        shown.Add(w)
                                        w.BeginInvoke(Sub()
                                                          Try
@@ -48,8 +47,8 @@ Public Module WhatIfUI
                                                          If Not w.IsDisposed Then w.Close()
                                                      End Sub)
                                    End Sub)
-        Using rules
-            Dim f As frmItems = StartItems(rules)
+        Using answers
+            Dim f As frmItems = StartItems(answers)
             f.btnShow.PerformClick()
             f.Close()
             ' The program leaves its closed dialogs to the finalizer, which cannot lay them out.
