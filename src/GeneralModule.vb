@@ -778,12 +778,13 @@ Module GeneralModule
         Dim strItem As String = ""
         Dim dblCurrentValue As Double = 0
         dgvTrans.Rows.Clear()
+        dgvAItemMths.Rows.Clear()
         If File.Exists(strCurrentTransFileName) Then
             Try
                 File.Copy(strCurrentTransFileName, strCurrentTransFileName & "Backup", True)
             Catch passExc As Exception
             End Try
-            strArr2 = Split(strCurrentTransFileName, "\")
+            strArr2 = Split(Replace(strCurrentTransFileName, "/", "\"), "\")
             If strArr2.Length < 3 Then
                 MsgBox("Folder path cannot be determined. File cannot be read.")
                 Exit Sub

@@ -30,7 +30,7 @@ Public Class frmBankFile
         Me.txtMonth.Text = passMonth
         ' This is what the caller gets if the form is closed from its title bar without pressing
         ' Accept or Exit. The file name part is empty.
-        ReturnParameter = ",1,2,3" & "ddMMyyyy"
+        ReturnParameter = ",1,2,3," & "ddMMyyyy"
     End Sub
 
     Private Sub btnSelect_Click(sender As Object, e As EventArgs) Handles btnSelect.Click

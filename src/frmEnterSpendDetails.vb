@@ -102,7 +102,7 @@ Public Class frmEnterSpendDetails
 
         strPath = ""
         intZ1 = 0
-        strSplit = Split(strFileName, "\")
+        strSplit = Split(Replace(strFileName, "/", "\"), "\")
         ' A path with fewer than three parts, such as a file in a drive root, is refused because
         ' the folder cannot be rebuilt with a trailing backslash.
         If strSplit.Length < 3 Then
@@ -414,10 +414,10 @@ Public Class frmEnterSpendDetails
         strNew = ""
         If strCurrentTransFileName = "" Then
             ' Without a stored name the transactions file sits beside the budget file with ".cfg"
-            ' replaced by "trx", e.g. "Home.cfg" becomes "Hometrx".
-            strCurrentTransFileName = Replace(strCurrentFileName, ".cfg", "trx")
+            ' replaced by ".trx", e.g. "Home.cfg" becomes "Home.trx".
+            strCurrentTransFileName = Replace(strCurrentFileName, ".cfg", ".trx")
         End If
-        Dim strSplit As String() = Split(strCurrentTransFileName, "\")
+        Dim strSplit As String() = Split(Replace(strCurrentTransFileName, "/", "\"), "\")
         If strSplit.Length < 3 Then
             MsgBox("Folder path cannot be determined. File cannot be read.")
             Exit Sub

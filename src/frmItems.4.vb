@@ -68,10 +68,10 @@ Partial Public Class frmItems
                   Try
                      'Delete the old file. This will be replaced when the save happens
                      File.Delete(sfd1.FileName)
-                     ' When an existing file is replaced, the .trx file beside the original name
-                     ' is removed as well.
-                     If File.Exists(Replace(strOriginalName, ".cfg", ".trx")) Then
-                        File.Delete(Replace(strOriginalName, ".cfg", ".trx"))
+                     ' When an existing file is replaced, the .trx file beside it is removed as
+                     ' well.
+                     If File.Exists(Replace(strFileName, ".cfg", ".trx")) Then
+                        File.Delete(Replace(strFileName, ".cfg", ".trx"))
                      End If
                   Catch ex As Exception
                      MsgBox("File cannot be saved to the nominated directory. Try another directory")
@@ -193,12 +193,11 @@ Partial Public Class frmItems
       System.Windows.Forms.Application.DoEvents()
 
       'Set the transaction file and the copy over the data to the new transaction file (it is saved separately)
-      GeneralModule.strCurrentTransFileName = Replace(GeneralModule.strCurrentFileName, ".cfg", "trx")
+      GeneralModule.strCurrentTransFileName = Replace(GeneralModule.strCurrentFileName, ".cfg", ".trx")
       ' The transaction file is only carried over when the budget was saved under a new name.
       If LCase(GeneralModule.strCurrentFileName) <> LCase(strOriginalName) Then
-         If File.Exists(Replace(strOriginalName, ".cfg", "trx")) Then
+         If File.Exists(Replace(strOriginalName, ".cfg", ".trx")) Then
             Try
-               File.Delete(Replace(strOriginalName, ".cfg", "trx"))
                File.Copy(Replace(strOriginalName, ".cfg", ".trx"), GeneralModule.strCurrentTransFileName, True) 
             Catch ex As Exception
                'Do nothing if there is a problem

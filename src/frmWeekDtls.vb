@@ -35,11 +35,13 @@ Public Class frmWeekDtls
             intSpdMlt = -1
         End If
 
+        ' The totals are held by budget-year position; each goes to its calendar month's row.
+        Dim intMonthNumbers() As Integer = Return_Column_Month_Numbers()
         For intidx = 0 To 11
-            intActInc(intidx) = glbAIMthVal(intidx) * intIncMlt
-            intBdgInc(intidx) = glbBIMthVal(intidx) * intIncMlt
-            intActSpd(intidx) = glbASMthVal(intidx) * intSpdMlt
-            intBdgSpd(intidx) = glbBSMthVal(intidx) * intSpdMlt
+            intActInc(intMonthNumbers(intidx)) = glbAIMthVal(intidx) * intIncMlt
+            intBdgInc(intMonthNumbers(intidx)) = glbBIMthVal(intidx) * intIncMlt
+            intActSpd(intMonthNumbers(intidx)) = glbASMthVal(intidx) * intSpdMlt
+            intBdgSpd(intMonthNumbers(intidx)) = glbBSMthVal(intidx) * intSpdMlt
         Next
         dgv1.Rows.Clear()
         For intidx = 0 To 11
@@ -84,9 +86,10 @@ Public Class frmWeekDtls
             If File.Exists(strCurrentTransFileName) = True Then
                 File.Delete(strCurrentTransFileName)
             End If
-            ' The file name is cleared even when no file existed, so later totals are built
-            ' without transactions.
+            ' The file name is cleared even when no file existed, and the transactions held in
+            ' memory are cleared with it, so later totals are built without them.
             strCurrentTransFileName = ""
+            LoadDGVTrans()
             Call Display_screen()
         End If
     End Sub
