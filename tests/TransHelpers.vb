@@ -54,26 +54,36 @@ Public Module TransHelpers
 
     ''' <summary>Faults met in the forms worked by Later, thrown again by Check.</summary>
     Private ReadOnly faults As New List(Of Exception)
+    ''' <summary>The forms worked by Later, disposed by Check (Mono fails finalizing them at exit).</summary>
+    Private ReadOnly worked As New List(Of Form)
 
     ''' <summary>
     ''' When a form of type T opens modally, act is run on it from its own message loop (so that
     ''' the dialogs it opens are answered), and the form is then closed unless keepOpen.
     ''' </summary>
     Public Sub Later(Of T As Form)(a As Answerer, act As Action(Of T), Optional keepOpen As Boolean = False)
-        a.OnForm(Of T)(Sub(x) x.BeginInvoke(Sub()
+        a.OnForm(Of T)(Sub(x)
+                           worked.Add(x)
+                           x.BeginInvoke(Sub()
                                                Try
                                                    act(x)
                                                Catch ex As Exception
                                                    faults.Add(ex)
+                                                   keepOpen = False
                                                End Try
                                                If Not keepOpen Then x.Close()
-                                           End Sub))
+                                           End Sub)
+                       End Sub)
     End Sub
 
     ''' <summary>Throws the first fault met in a form worked by Later, and any unexpected message.</summary>
     Public Sub Check(a As Answerer)
         Dim lst As New List(Of Exception)(faults)
         faults.Clear()
+        For Each x As Form In Enumerable.Reverse(worked.ToList)
+            x.Dispose()
+        Next
+        worked.Clear()
         If lst.Count > 0 Then Throw New Exception("In a form: " & lst(0).ToString)
         Assert.Empty(a.Unexpected)
     End Sub
@@ -85,6 +95,11 @@ Public Module TransHelpers
         f.btnShow.PerformClick()
         Check(a)
     End Sub
+
+    ''' <summary>The texts of a grid's column, without the row for a new entry.</summary>
+    Public Function Column(grid As DataGridView, intCol As Integer) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Trim(CStr(r.Cells(intCol).Value))).ToArray
+    End Function
 
     ''' <summary>A click on a cell of a grid, as the program handles it.</summary>
     Public Sub ClickCell(frm As Form, strGrid As String, intCol As Integer, intRow As Integer)

@@ -15,4 +15,155 @@ Public Class TransTests
                                   End Sub, "7")
         End Using
     End Sub
+
+    ''' <summary>Opens Enter money details for March from Week Details and runs act on it.</summary>
+    Private Sub OnMarch(f As frmItems, a As Answerer, act As Action(Of frmEnterSpendDetails))
+        OnWeekDetails(f, a, Sub(w)
+                                Later(a, act, True)
+                                ClickCell(w, "dgv1", 0, 2)
+                            End Sub)
+    End Sub
+
+    ''' <summary>Picks a budget item, then types date, description and value and presses OK.</summary>
+    Private Sub Enter(e As frmEnterSpendDetails, intItemRow As Integer, strDate As String, strDesc As String, strValue As String)
+        ClickCell(e, "dgv1", 1, intItemRow)
+        e.cboDate.Text = strDate
+        e.txtDescription.Text = strDesc
+        e.txtValue.Text = strValue
+        e.btnOK.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub EnterChangeRemoveAndSaveTransactions()
+        Dim strDir As String = MakeBudget()
+        Using a As New Answerer
+            a.Reply("Information has been saved", "OK")
+            WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
+                                                           Enter(e, 1, "05/03", "March rent", "1200")
+                                                           Enter(e, 2, "15/03", "Pay", "3000")
+                                                           ClickCell(e, "dgv2", 0, 0)
+                                                           e.txtValue.Text = "1250"
+                                                           e.btnOK.PerformClick()
+                                                           ClickCell(e, "dgv2", 0, 1)
+                                                           e.btnRemove.PerformClick()
+                                                           e.btnSave.PerformClick()
+                                                           e.btnExit.PerformClick()
+                                                       End Sub))
+            Assert.Equal({"02,05/03,Household,Rent,March rent,Spend,1250.00,00002"}, ReadEncrypted(Path.Combine(strDir, "Budget.trx")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RestoreUndoesAndExitAsksToSave()
+        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Using a As New Answerer
+            a.Reply("Do you want to save the changes", "Yes")
+            WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
+                                                           Enter(e, 2, "15/03", "Pay", "3000")
+                                                           e.btnClear.PerformClick()
+                                                           Assert.Equal({"March rent"}, Column(e.dgv2, 3))
+                                                           Enter(e, 2, "16/03", "Bonus", "100")
+                                                           e.btnExit.PerformClick()
+                                                       End Sub))
+            Assert.Contains(a.Seen, Function(x) x.Contains("save the changes"))
+            Assert.Equal({"02,05/03,Household,Rent,March rent,Spend,1200.00,00002", "02,16/03,Household,Salary,Bonus,Income,100.00,00003"},
+                         ReadEncrypted(Path.Combine(strDir, "Budget.trx")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedTransactionsAreShownAfterRestart()
+        Dim strDir As String = MakeBudget()
+        Using a As New Answerer
+            a.Reply("Save to the existing file name", "Yes").Reply("Information has been saved", "OK")
+            WithBudget(strDir, a, Sub(f)
+                                      f.btnSave.PerformClick()
+                                      OnMarch(f, a, Sub(e)
+                                                        Enter(e, 1, "05/03", "March rent", "1200")
+                                                        e.btnSave.PerformClick()
+                                                        e.btnExit.PerformClick()
+                                                    End Sub)
+                                  End Sub)
+        End Using
+        Using a As New Answerer
+            Dim lstReport As ListBox = Nothing
+            Later(Of frmMonthly)(a, Sub(m)
+                                        Assert.Equal(clrActualBackground, m.dgv1(3, 1).Style.BackColor)
+                                        Assert.NotEqual(clrActualBackground, m.dgv1(4, 1).Style.BackColor)
+                                        Later(Of PrintPreviewDialog)(a, Sub(p) Return)
+                                        Later(Of frmReportDetail)(a, Sub(r)
+                                                                         r.btnPrint.PerformClick()
+                                                                         lstReport = r.GetType.GetField("lstDtls", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(r)
+                                                                     End Sub)
+                                        m.btnPrintDetail.PerformClick()
+                                        Later(Of frmWeekDtls)(a, Sub(w) Assert.Equal("1200", w.dgv1(7, 2).Value))
+                                        m.btnEnterDetails.PerformClick()
+                                    End Sub)
+            WithBudget(strDir, a, Sub(f) f.btnShow.PerformClick())
+            Check(a)
+            Assert.Contains(lstReport.Items.Cast(Of String), Function(s) s.Contains("March rent"))
+        End Using
+    End Sub
+
+    ''' <summary>Locate Bank File: picks the CSV file with the given lines, or closes by the title bar when none.</summary>
+    Private Sub LocateBankFile(e As frmEnterSpendDetails, a As Answerer, ParamArray csv() As String)
+        If csv.Length = 0 Then
+            Later(Of frmBankFile)(a, Sub(b) Return)
+        Else
+            Dim strCsv As String = Path.Combine(StorageRoot, "bank" & Guid.NewGuid.ToString("N") & ".csv")
+            File.WriteAllLines(strCsv, csv)
+            a.PickFile(strCsv)
+            Later(Of frmBankFile)(a, Sub(b)
+                                         b.btnSelect.PerformClick()
+                                         b.btnAccept.PerformClick()
+                                     End Sub, True)
+        End If
+        e.btnSelect.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub BankFileRowsBecomeTransactionsOneOrSeveral()
+        Dim strDir As String = MakeBudget()
+        Using a As New Answerer
+            a.Reply("accept the default description", "No").Reply("Information has been saved", "OK")
+            WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
+                                                           LocateBankFile(e, a, "05/03/2024,-45.20,Supermarket", "02/04/2024,-10.00,April", "12/03/2024,-30.00,Fuel", "20/03/2024,-8.50,Chemist")
+                                                           Assert.Equal({"05/03/2024", "12/03/2024", "20/03/2024"}, Column(e.dgv3, 0))
+                                                           ClickCell(e, "dgv1", 1, 1)
+                                                           ClickCell(e, "dgv3", 0, 0)
+                                                           Assert.Equal({"05/03", "Supermarket", "45.20"}, {e.cboDate.Text, e.txtDescription.Text, e.txtValue.Text})
+                                                           e.btnOK.PerformClick()
+                                                           ClickCell(e, "dgv1", 1, 1)
+                                                           e.ckbMulti.Checked = True
+                                                           e.dgv3.Rows(0).Selected = True
+                                                           e.dgv3.Rows(1).Selected = True
+                                                           ClickCell(e, "dgv3", 0, 1)
+                                                           e.btnOK.PerformClick()
+                                                           Assert.Empty(Column(e.dgv3, 0))
+                                                           Assert.Equal({"Supermarket", "Fuel", "Chemist"}, Column(e.dgv2, 3))
+                                                           Assert.Equal({"45.20", "30.00", "8.50"}, Column(e.dgv2, 5))
+                                                           e.btnSave.PerformClick()
+                                                           e.btnExit.PerformClick()
+                                                       End Sub))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BankFileDatesDayFirstUnlessAMonthPasses12AndClosingReturnsNoFile()
+        Dim strDir As String = MakeBudget()
+        Using a As New Answerer
+            a.Reply("Information has been saved", "OK")
+            WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
+                                                           LocateBankFile(e, a)
+                                                           Assert.Equal("", e.txtbankfile.Text)
+                                                           LocateBankFile(e, a, "03/05/2024,-1,A", "03/15/2024,-2,B")
+                                                           Assert.Equal("MM/dd/yyyy", glbDateCSVFormat)
+                                                           Assert.Equal({"05/03/2024", "15/03/2024"}, Column(e.dgv3, 0))
+                                                           LocateBankFile(e, a, "05/03/2024,-1,A", "15/03/2024,-2,B")
+                                                           Assert.Equal("dd/MM/yyyy", glbDateCSVFormat)
+                                                           Assert.Equal(2, Column(e.dgv3, 0).Length)
+                                                           e.btnExit.PerformClick()
+                                                       End Sub))
+        End Using
+    End Sub
 End Class
