@@ -166,4 +166,122 @@ Public Class TransTests
                                                        End Sub))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StartNewYearClearsTransactions()
+        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim dblActual As Double = -1
+        Using a As New Answerer
+            a.Reply("delete the transactions", "Yes")
+            WithBudget(strDir, a, Sub(f)
+                                      Later(Of frmMonthly)(a, Sub(m)
+                                                                  m.btnEnterDetails.PerformClick()
+                                                                  dblActual = m.FindActual("2", "Rent")
+                                                              End Sub)
+                                      Later(Of frmWeekDtls)(a, Sub(w)
+                                                                   Assert.Equal("1200", w.dgv1(7, 2).Value)
+                                                                   w.btnNewYear.PerformClick()
+                                                                   Assert.Equal("0", w.dgv1(7, 2).Value)
+                                                               End Sub)
+                                      f.btnShow.PerformClick()
+                                      Check(a)
+                                  End Sub)
+        End Using
+        Assert.Equal(0, dblActual)
+        Assert.False(File.Exists(Path.Combine(strDir, "Budget.trx")))
+    End Sub
+
+    ''' <summary>
+    ''' Saves the budget under strName in the folder a/b of strDir, typed as "strDir/a\b\strName"
+    ''' (the save takes a path of at least three parts split on "\").
+    ''' </summary>
+    Private Sub SaveAs(strDir As String, strName As String, ParamArray replies() As String)
+        Directory.CreateDirectory(Path.Combine(strDir, "a", "b"))
+        Using a As New Answerer
+            a.Reply("Save to the existing file name", "No").PickFile(strDir & "/a\b\" & strName)
+            For Each strReply As String In replies
+                a.Reply(strReply, "Yes")
+            Next
+            WithBudget(strDir, a, Sub(f) f.btnSave.PerformClick())
+            Assert.Empty(a.Unexpected)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsNewNameTakesTheTransactions()
+        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        SaveAs(strDir, "New.cfg")
+        Assert.Equal({"02,05/03,Household,Rent,March rent,Spend,1200.00,00002"}, ReadEncrypted(Path.Combine(strDir, "a", "b", "New.trx")))
+        Assert.True(File.Exists(Path.Combine(strDir, "Budget.trx")))
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsOverAnotherBudgetReplacesItsTransactionsOnly()
+        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strOther As String = Path.Combine(strDir, "a", "b", "Other")
+        Directory.CreateDirectory(Path.Combine(strDir, "a", "b"))
+        File.Copy(Path.Combine(strDir, "Budget.cfg"), strOther & ".cfg")
+        WriteEncrypted(strOther & ".trx", {"03,01/04,Household,Rent,Other rent,Spend,5.00,00002"})
+        SaveAs(strDir, "Other.cfg", "File already exists")
+        Assert.Equal({"02,05/03,Household,Rent,March rent,Spend,1200.00,00002"}, ReadEncrypted(strOther & ".trx"))
+        Assert.True(File.Exists(Path.Combine(strDir, "Budget.trx")))
+    End Sub
+
+    <Fact>
+    Public Sub SavingAgainDoesNotAddTheActualsAgain()
+        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim dblActual As Double = -1
+        Using a As New Answerer
+            a.Reply("Information has been saved", "OK").Reply("Information has been saved", "OK")
+            WithBudget(strDir, a, Sub(f)
+                                      Later(Of frmMonthly)(a, Sub(m)
+                                                                  m.btnEnterDetails.PerformClick()
+                                                                  dblActual = m.FindActual("2", "Rent")
+                                                              End Sub)
+                                      Later(Of frmWeekDtls)(a, Sub(w) ClickCell(w, "dgv1", 0, 2))
+                                      Later(Of frmEnterSpendDetails)(a, Sub(e)
+                                                                            e.btnSave.PerformClick()
+                                                                            e.btnSave.PerformClick()
+                                                                        End Sub)
+                                      f.btnShow.PerformClick()
+                                      Check(a)
+                                  End Sub)
+        End Using
+        Assert.Equal(1200, dblActual)
+    End Sub
+
+    <Fact>
+    Public Sub TransactionsReadAndSavedWithForwardSlashPaths()
+        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Using a As New Answerer
+            a.Reply("Information has been saved", "OK")
+            WithBudget(strDir, a, Sub(f)
+                                      strCurrentFileName = Path.Combine(strDir, "Budget.cfg")
+                                      strCurrentTransFileName = Path.Combine(strDir, "Budget.trx")
+                                      LoadDGVTrans()
+                                      Assert.Equal(2, dgvTrans.RowCount)
+                                      Later(Of frmWeekDtls)(a, Sub(w) ClickCell(w, "dgv1", 0, 2))
+                                      Later(Of frmEnterSpendDetails)(a, Sub(e)
+                                                                            Enter(e, 2, "15/03", "Pay", "3000")
+                                                                            e.btnSave.PerformClick()
+                                                                        End Sub)
+                                      Using w As New frmWeekDtls
+                                          w.ShowDialog()
+                                      End Using
+                                      Check(a)
+                                  End Sub)
+        End Using
+        Assert.Equal(2, ReadEncrypted(Path.Combine(strDir, "Budget.trx")).Length)
+    End Sub
+
+    <Fact>
+    Public Sub CorruptTransactionsFileIsDeleted()
+        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,notanumber")
+        Using a As New Answerer
+            a.Reply("Transaction file is corrupt", "OK")
+            WithBudget(strDir, a, Sub(f) Assert.Equal(1, dgvTrans.RowCount))
+            Assert.Empty(a.Unexpected)
+        End Using
+        Assert.False(File.Exists(Path.Combine(strDir, "Budget.trx")))
+    End Sub
 End Class
