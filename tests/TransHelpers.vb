@@ -17,6 +17,7 @@ Public Module TransHelpers
     End Sub
 
     Public Function ReadEncrypted(strFile As String) As String()
+        Assert.True(File.Exists(strFile), strFile & " is missing")
         Decrypt(strFile, strFile & ".txt")
         Dim lines() As String = File.ReadAllLines(strFile & ".txt")
         File.Delete(strFile & ".txt")
