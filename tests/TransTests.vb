@@ -11,6 +11,12 @@ Public Class TransTests
                                                               Assert.Equal("Mar", w.dgv1(0, 2).Value)
                                                               Assert.Equal("1200", w.dgv1(7, 2).Value)
                                                               Assert.Equal("0", w.dgv1(7, 8).Value)
+                                                              Later(Of frmEnterSpendDetails)(a, Sub(e)
+                                                                                                    Assert.Equal(w.dgv1(2, 2).Value, e.txtWeek.Text)
+                                                                                                    Assert.Equal(CStr(w.dgv1(2, 2).Value).Substring(0, 5), e.cboDate.Items(0))
+                                                                                                    Assert.Equal({"March rent"}, Column(e.dgv2, 3))
+                                                                                                End Sub)
+                                                              ClickCell(w, "dgv1", 2, 2)
                                                           End Sub)
                                   End Sub, "7")
         End Using
