@@ -50,6 +50,7 @@ Public Module TransHelpers
         Finally
             If strLast = "" Then DeleteSetting(strApp, "File", "LastFile") Else SaveSetting(strApp, "File", "LastFile", strLast)
             Save_Settings_Calendar(strCal)
+            glbCalendarType = strCal
         End Try
     End Sub
 
