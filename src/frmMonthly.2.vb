@@ -161,7 +161,7 @@ Partial Public Class frmMonthly
         intCount2 = 0
         ' Entry 0 is 0 and each later entry adds one more month's days, so the 13 entries are
         ' running totals, e.g. months of 31, 28 and 31 days give 0, 31, 59, 90. Unlike the loop
-        ' above, the index wraps only after reaching 12.
+        ' above, the index wraps only after reaching 12, and to 1, as month n sits at index n.
         Do Until intCount2 = 13  '12 then next month . This is last month before start month to ensure final value is 364
             If intCount2 = 0 Then
                 strProgDays(intCount2) = 0 '0 first
@@ -170,7 +170,7 @@ Partial Public Class frmMonthly
                 strProgDays(intCount2) = intMthsum.ToString
             End If
             If intStartMonth = 12 Then
-                intStartMonth = 0  'reset counter
+                intStartMonth = 1  'reset counter
             Else
                 intStartMonth = intStartMonth + 1
             End If
@@ -230,10 +230,10 @@ Partial Public Class frmMonthly
         strFolder = ""
         intCount4 = 0
         Dim strA1() As String
-        ' The folder is everything before the last backslash. At least three parts are required,
+        ' The folder is everything before the last \ or /. At least three parts are required,
         ' so "C:\Budget\home.cfg" gives "C:\Budget\". A file directly in a drive root, or an empty
         ' name, is rejected.
-        strA1 = Split(strReadIn, "\")
+        strA1 = Split(strReadIn.Replace("/", "\"), "\")
 
         If strA1.Length < 3 Then
             MsgBox("Folder path cannot be determined. File cannot be read.")

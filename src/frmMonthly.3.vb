@@ -218,10 +218,9 @@ Partial Public Class frmMonthly
             If intPeriod = 0 Then
                 If dblWeeks <> 0 Then
                     intTotal = 0
-                    For intCount = intStart To 11
+                    For intCount = intStart To intEnd
                         ' This works out to weeks in the month times strArr(6) times the amount.
-                        ' For example, 4.3 weeks with strArr(6) = 5 and 10 per day gives 215. This
-                        ' branch runs to month 12 whatever the end month is.
+                        ' For example, 4.3 weeks with strArr(6) = 5 and 10 per day gives 215.
                         intMthVal(intCount) = strWeeksInMonths(intCount) * dblWeeks * 7 * intAmount
                         intTotal = intTotal + intMthVal(intCount)
                         Totals(strArr(2), intCount, intMthVal(intCount))
@@ -329,7 +328,7 @@ Partial Public Class frmMonthly
                 ' While once the month passes intEnd.
                 While blnFinish = False
                     intWeek = intWeek + CInt(strArr(5))
-                    If intWeek > dblProgWeeks(intCount + 1) Then
+                    Do While intWeek > dblProgWeeks(intCount + 1)
 
                         intCount = intCount + 1
 
@@ -337,7 +336,7 @@ Partial Public Class frmMonthly
                             Exit While
                         End If
 
-                    End If
+                    Loop
                     intMthVal(intCount) += intAmt
                     intTotal += intAmt
                     Totals(strArr(2), intCount, intAmt)

@@ -134,29 +134,29 @@ Partial Public Class frmMonthly
                     ' display position. A value of Nothing concatenates as an empty field.
                     strPrintCard = Me.dgv1.Item(0, intRow).Value & ","
                     intCol = 0
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value & ","
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
                     intCol += 1
-                    strPrintCard &= Me.dgv1.Item(array(intCol), intRow).Value
+                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "")
                     strPrintCard &= vbCrLf
                     objWriter.Write(strPrintCard)
                 Next
@@ -267,6 +267,8 @@ Partial Public Class frmMonthly
             intStartMargin = intLeftMargin
             blnFirstOnPage = True
             intPrintRow = 0
+            intNoOfLines = 0
+            ReDim dblSubTotals(13)
         Else
             intPageNo = 0
         End If

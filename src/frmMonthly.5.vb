@@ -39,10 +39,10 @@ Partial Public Class frmMonthly
                 ' Cut or padded to exactly 32 characters so the 13 nine-character amount columns
                 ' line up: 32 + 13 x 9 = 149 characters per row.
                 strwork = Strings.Left(dgv1.Item(0, intPrintRow).Value.ToString, 32).PadRight(32)
-                ' A row with a blank total column is a group heading. The previous group's
+                ' A Heading row is a group heading. The previous group's
                 ' subtotals print first, then the heading in large bold, and then the accumulators
                 ' restart.
-                If Len(Trim(dgv1.Item(13, intPrintRow).Value.ToString)) = 0 Then
+                If dgv1.Item(14, intPrintRow).Value = "Heading" Then
                     'Do subtotals
                     If intNoOfLines > 1 Then
                         ' The rule is drawn 4 units above the subtotal row and starts 250 units

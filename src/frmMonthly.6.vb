@@ -237,8 +237,10 @@ Partial Public Class frmMonthly
 
                 ' Slots are filled in ascending order, so each assignment only shifts columns that
                 ' have not been placed yet. intRowc carries on into the second loop for the same
-                ' reason.
+                ' reason. Mono instead sorts a tie with the column already in that slot by Index, so
+                ' a column left behind it goes one slot lower, after the column placed before it.
                 dgv1.Columns.Item(CInt(intNewRow)).DisplayIndex = intRowc
+                If dgv1.Columns.Item(CInt(intNewRow)).DisplayIndex <> intRowc Then dgv1.Columns.Item(CInt(intNewRow)).DisplayIndex = intRowc - 1
                 intNewRow += 1
                 intRowc = intRowc + 1
                 i1 = i1 - 1
@@ -350,9 +352,9 @@ Partial Public Class frmMonthly
                 Dim intActualT As Integer = 0
                 If Not IsNothing(dgv1.Item(0, e.RowIndex).Value) Then
                     dtCStart = Now
-                    ' The month name comes from the clicked column's Index, not its display slot,
-                    ' and the year is always the current one.
-                    strFirstDay = CStr(dtCStart.Year) & "-" & glbMonthNamesG(e.ColumnIndex - 1) & "-" & "01"
+                    ' The month name is the clicked column's header, and the year is always the
+                    ' current one.
+                    strFirstDay = CStr(dtCStart.Year) & "-" & dgv1.Columns(e.ColumnIndex).HeaderText & "-" & "01"
                     dtCStart = CDate(strFirstDay)
                     ' The last day is the first of the next month minus one day. For February in a
                     ' leap year this gives "01/02 to 29/02".

@@ -225,7 +225,7 @@ Public Class frmReportDetail
                     ' column. Transaction rows leave that column empty and write the amount after
                     ' the description.
                     If strPO = "" Then
-                        strDate = strDate & strItemNo
+                        strDate = strDate & strItemNo.Replace(",", "")
 
                         strDate = strDate & strPO + ","                         'No PO number
 
@@ -433,8 +433,9 @@ Public Class frmReportDetail
             'Start this for month 0 + start month and end month as on the user screen
             strDesc1 = Strings.Left(dgvTrans.Item(0, intD).Value.ToString, 2)           'Month number
 
-            ' Month numbers here are 0 to 11, the same scale as intStartMonthNo and intEndMonthNo.
-            If CInt(strDesc1) >= intStartMonthNo And CDbl(strDesc1) <= intEndMonthNo Then
+            ' Month numbers here are calendar months 0 to 11; intStartMonthNo and intEndMonthNo are
+            ' positions in the budget year, which starts at month glbCalendarType.
+            If (CInt(strDesc1) + 13 - glbCalendarType) Mod 12 >= intStartMonthNo And (CInt(strDesc1) + 13 - glbCalendarType) Mod 12 <= intEndMonthNo Then
                 strWork = dgvTrans.Item(7, intD).Value.ToString.PadRight(5)                        'PO and key to Lookup table
 
                 ' The PO in column 7, padded to five, is compared with the first five characters
