@@ -53,7 +53,7 @@ Public Class Answerer
     ''' <summary>A file dialog gets the path typed into its name box and is accepted.</summary>
     Public Function PickFile(path As String) As Answerer
         rules.Add(Function(f)
-                      If f.GetType.Name <> "FileDialogForm" Then Return False
+                      If f.GetType.Name <> "DialogForm" Then Return False
                       Dim box = Controls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                       box.Text = path
                       Return ClickButton(f, "Open") OrElse ClickButton(f, "Save")

@@ -1,0 +1,146 @@
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+
+''' <summary>
+''' Budgets written for the tests of the monthly summary and the detail report, and the steps that
+''' open those windows from the main window and read what they print.
+''' </summary>
+Public Module MonthlyHelp
+
+    ''' <summary>
+    ''' Writes a budget "Budget for name" with an opening balance of 1000 and the given lines, and
+    ''' the transactions if any, into a new folder; returns the .cfg path, written with "/".
+    ''' </summary>
+    Public Function MakeBudget(name As String, lines() As String, Optional trx() As String = Nothing) As String
+        Dim strDir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, "sbm" & Guid.NewGuid.ToString("N"))).FullName
+        Dim strPlain As String = Path.Combine(strDir, "plain")
+        File.WriteAllText(strPlain, "Budget for " & name & ";1000;Pword=;00099" & vbCrLf & String.Join(vbCrLf, lines) & vbCrLf)
+        Encrypt(strPlain, strDir & "/Home.cfg")
+        If trx IsNot Nothing Then
+            File.WriteAllText(strPlain, String.Join(vbCrLf, trx) & vbCrLf)
+            Encrypt(strPlain, strDir & "/Home.trx")
+        End If
+        File.Delete(strPlain)
+        Return strDir & "/Home.cfg"
+    End Function
+
+    ''' <summary>A name no other run prints, to find this test's printed page by.</summary>
+    Public Function UniqueName() As String
+        Return "T" & Guid.NewGuid.ToString("N").Substring(0, 10)
+    End Function
+
+    ''' <summary>
+    ''' Opens the budget in the main window as its most recent file, shows the monthly summary
+    ''' (with the year starting at month calendar, and after before runs), runs work in it and
+    ''' closes it; a failure in work is thrown here.
+    ''' </summary>
+    Public Sub InSummary(budget As String, a As Answerer, work As Action(Of frmMonthly), Optional calendar As String = Nothing, Optional before As Action = Nothing)
+        SaveSetting("SB", "File", "LastFile", budget.Replace("/", "\"))
+        a.Reply("open an existing budget", "Yes").Reply("Most recent file saved", "Yes")
+        Dim f As frmItems = StartItems(a)
+        DeleteSetting("SB", "File", "LastFile")
+        Dim strCalendar As String = glbCalendarType
+        Try
+            If calendar IsNot Nothing Then glbCalendarType = calendar
+            If before IsNot Nothing Then before()
+            ShowSummary(f, a, work)
+        Finally
+            glbCalendarType = strCalendar
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>A failure in work done inside a window, thrown when the window has closed.</summary>
+    Private Failure As Exception
+
+    ''' <summary>Clicks "Show Monthly Information" and runs work in the summary, then closes it.</summary>
+    Public Sub ShowSummary(f As frmItems, a As Answerer, work As Action(Of frmMonthly))
+        Failure = Nothing
+        Within(a, work)
+        f.btnShow.PerformClick()
+        If Failure IsNot Nothing Then ExceptionDispatchInfo.Capture(Failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Runs work in the next modal window of type T once it has loaded and no window is open over
+    ''' it, so that work may open further windows; the window is closed after it.
+    ''' </summary>
+    Public Sub Within(Of T As Form)(a As Answerer, work As Action(Of T))
+        a.OnForm(Of T)(Sub(w)
+                           Dim tmr As New Timer With {.Interval = 100}
+                           AddHandler tmr.Tick, Sub()
+                                                    If Application.OpenForms.Cast(Of Form).Last(Function(x) x.Visible) IsNot w Then Return
+                                                    tmr.Dispose()
+                                                    Try
+                                                        work(w)
+                                                    Catch ex As Exception
+                                                        If Failure Is Nothing Then Failure = ex
+                                                    Finally
+                                                        w.Close()
+                                                    End Try
+                                                End Sub
+                           tmr.Start()
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next print preview by printing it, answering the printer dialog with OK, and
+    ''' closing it. Mono's Print button in the preview only writes "do print here" (and its
+    ''' preview leaves the document printing to the preview), so this does what that button does
+    ''' on Windows.
+    ''' </summary>
+    Public Sub PrintFromPreview(a As Answerer)
+        Within(Of PrintPreviewDialog)(a, Sub(p)
+                                             a.OnForm(Of Form)(Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick())
+                                             p.Document.PrintController = New Printing.StandardPrintController
+                                             p.Document.Print()
+                                         End Sub)
+    End Sub
+
+    ''' <summary>The text of the page printed (to the PDF printer) that holds marker.</summary>
+    Public Function PrintedText(marker As String) As String
+        Return PrintedTexts(marker, 1)(0)
+    End Function
+
+    ''' <summary>The texts of the given number of printed documents that hold marker.</summary>
+    Public Function PrintedTexts(marker As String, count As Integer) As List(Of String)
+        Dim texts As New List(Of String)
+        WaitFor(Function()
+                    Dim pdfs() As String = If(Directory.Exists("/root/PDF"), Directory.GetFiles("/root/PDF", "*.pdf"), {})
+                    texts = pdfs.Select(Function(p) Run("pdftotext", "-layout """ & p & """ -")).Where(Function(t) t.Contains(marker)).ToList
+                    Return texts.Count >= count
+                End Function, 60)
+        Return texts
+    End Function
+
+    ''' <summary>The first picture on a printed page, or Nothing.</summary>
+    Public Function PdfImage(pdf As String) As Bitmap
+        Dim strRoot As String = Path.Combine(Path.GetTempPath, UniqueName())
+        Run("pdfimages", "-png """ & pdf & """ " & strRoot)
+        If Not File.Exists(strRoot & "-000.png") Then Return Nothing
+        Return New Bitmap(strRoot & "-000.png")
+    End Function
+
+    ''' <summary>Runs a program and returns what it wrote.</summary>
+    Public Function Run(program As String, args As String) As String
+        Dim psi As New ProcessStartInfo(program, args)
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        psi.RedirectStandardError = True
+        Using p As Process = Process.Start(psi)
+            Dim strOut As String = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
+            Return strOut
+        End Using
+    End Function
+
+    ''' <summary>The value of a private field of the program.</summary>
+    Public Function FieldOf(target As Object, name As String) As Object
+        Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
+    End Function
+
+    ''' <summary>Clicks a cell of the summary's grid (row -1 is the column header).</summary>
+    Public Sub ClickCell(m As frmMonthly, col As Integer, row As Integer, button As MouseButtons)
+        CallPrivate(m.dgv1, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(col, row, 0, 0, New MouseEventArgs(button, 1, 0, 0, 0)))
+    End Sub
+End Module
