@@ -168,6 +168,8 @@ Partial Public Class frmMonthly
                     ' The shell opens the file with whatever program is associated with .csv
                     ' files.
                     pi.UseShellExecute = True
+                    ' Mono cannot hand a document to the shell, so there xdg-open is asked to open it.
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then pi.Arguments = """" & pi.FileName & """" : pi.FileName = "xdg-open"
 
                     System.Diagnostics.Process.Start(pi)
                 End If

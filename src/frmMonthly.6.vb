@@ -202,7 +202,9 @@ Partial Public Class frmMonthly
     End Function
     
 
-    Private Sub dgv1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgv1.CellMouseClick
+    ' Mono raises only ColumnHeaderMouseClick for a click on a column header; Windows raises both,
+    ' and bringing the same month first twice changes nothing.
+    Private Sub dgv1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgv1.CellMouseClick, dgv1.ColumnHeaderMouseClick
         Dim intMth As Integer = 0
         Dim intNewRow As Integer
         Dim intRowNo As Integer = 0

@@ -273,6 +273,8 @@ Public Class frmReportDetail
                     ' Shell execution opens the file with whatever program is associated with its
                     ' extension.
                     strExcelInfo.UseShellExecute = True
+                    ' Mono cannot hand a document to the shell, so there xdg-open is asked to open it.
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then strExcelInfo.Arguments = """" & strExcelInfo.FileName & """" : strExcelInfo.FileName = "xdg-open"
                     System.Diagnostics.Process.Start(strExcelInfo)
                 End If
 

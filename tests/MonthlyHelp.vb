@@ -141,6 +141,10 @@ Public Module MonthlyHelp
 
     ''' <summary>Clicks a cell of the summary's grid (row -1 is the column header).</summary>
     Public Sub ClickCell(m As frmMonthly, col As Integer, row As Integer, button As MouseButtons)
-        CallPrivate(m.dgv1, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(col, row, 0, 0, New MouseEventArgs(button, 1, 0, 0, 0)))
+        Dim rc As Rectangle = m.dgv1.GetCellDisplayRectangle(col, row, False)
+        Dim e As New MouseEventArgs(button, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
+        CallPrivate(m.dgv1, "OnMouseDown", e)
+        CallPrivate(m.dgv1, "OnMouseUp", e)
+        CallPrivate(m.dgv1, "OnMouseClick", e)
     End Sub
 End Module

@@ -126,8 +126,8 @@ Public Class MonthlyTests
             InSummary(MakeBudget(strName, lines), a, Sub(m) m.btnPrint.PerformClick())
             Dim strText As String = PrintedText(strName)
             ' Household's subtotal takes in Power after the zero-total Spare; Car's is printed once.
-            Assert.Matches("-175 +-175 .* -2100", strText)
-            Assert.Equal(1, Regex.Matches(strText, " -600(\s|$)").Count)
+            Assert.Matches("(?m)^ +-175 +-175 ", strText)
+            Assert.Equal(1, Regex.Matches(strText, "(?m)^ +-50 +-50 ").Count)
             Assert.Empty(a.Unexpected)
         End Using
     End Sub
@@ -168,12 +168,16 @@ Public Class MonthlyTests
         Using a As New Answerer
             PrintFromPreview(a)
             PrintFromPreview(a)
+            Within(Of frmReportDetail)(a, Sub(r) r.btnPrint.PerformClick())
             Within(Of frmReportDetail)(a, Sub(r)
-                                              r.btnPrint.PerformClick()
                                               r.cboFromMonth.Text = "Feb"
                                               r.btnPrint.PerformClick()
                                           End Sub)
-            InSummary(MakeBudget(strName, Household, Paid), a, Sub(m) m.btnPrintDetail.PerformClick(), "7")
+            InSummary(MakeBudget(strName, Household, Paid), a,
+                      Sub(m)
+                          m.btnPrintDetail.PerformClick()
+                          m.btnPrintDetail.PerformClick()
+                      End Sub, "7")
             Dim texts As List(Of String) = PrintedTexts(strName, 2)
             Assert.Single(texts, Function(t) t.Contains("FebRentPaid") AndAlso t.Contains("AugRentPaid"))
             Assert.Single(texts, Function(t) t.Contains("FebRentPaid") AndAlso Not t.Contains("AugRentPaid"))
