@@ -24,9 +24,12 @@ Public Module MonthlyHelp
         Return strDir & "/Home.cfg"
     End Function
 
-    ''' <summary>A name no other run prints, to find this test's printed page by.</summary>
+    ''' <summary>
+    ''' A name no other run prints, to find this test's printed page by (digits, which the PDF's
+    ''' text does not turn into ligatures).
+    ''' </summary>
     Public Function UniqueName() As String
-        Return "T" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        Return "T" & (Guid.NewGuid.GetHashCode And Integer.MaxValue).ToString
     End Function
 
     ''' <summary>
@@ -50,6 +53,9 @@ Public Module MonthlyHelp
         End Try
     End Sub
 
+    ''' <summary>The dialogs worked by Within, to be disposed when the summary has closed.</summary>
+    Private ReadOnly Shown As New List(Of Form)
+
     ''' <summary>A failure in work done inside a window, thrown when the window has closed.</summary>
     Private Failure As Exception
 
@@ -58,6 +64,12 @@ Public Module MonthlyHelp
         Failure = Nothing
         Within(a, work)
         f.btnShow.PerformClick()
+        ' The program leaves its dialogs to the finalizer, where Mono fails on a form that has an
+        ' owner and ends the run; so they are disposed here.
+        For Each w As Form In Shown
+            w.Dispose()
+        Next
+        Shown.Clear()
         If Failure IsNot Nothing Then ExceptionDispatchInfo.Capture(Failure).Throw()
     End Sub
 
@@ -67,6 +79,7 @@ Public Module MonthlyHelp
     ''' </summary>
     Public Sub Within(Of T As Form)(a As Answerer, work As Action(Of T))
         a.OnForm(Of T)(Sub(w)
+                           Shown.Insert(0, w)
                            Dim tmr As New Timer With {.Interval = 100}
                            AddHandler tmr.Tick, Sub()
                                                     If Application.OpenForms.Cast(Of Form).Last(Function(x) x.Visible) IsNot w Then Return
@@ -76,7 +89,7 @@ Public Module MonthlyHelp
                                                     Catch ex As Exception
                                                         If Failure Is Nothing Then Failure = ex
                                                     Finally
-                                                        w.Close()
+                                                        If w.Visible Then w.Close()
                                                     End Try
                                                 End Sub
                            tmr.Start()
@@ -91,7 +104,10 @@ Public Module MonthlyHelp
     ''' </summary>
     Public Sub PrintFromPreview(a As Answerer)
         Within(Of PrintPreviewDialog)(a, Sub(p)
-                                             a.OnForm(Of Form)(Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick())
+                                             a.OnForm(Of Form)(Sub(d)
+                                                                   Shown.Insert(0, d)
+                                                                   d.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
+                                                               End Sub)
                                              p.Document.PrintController = New Printing.StandardPrintController
                                              p.Document.Print()
                                          End Sub)
@@ -118,7 +134,9 @@ Public Module MonthlyHelp
         Dim strRoot As String = Path.Combine(Path.GetTempPath, UniqueName())
         Run("pdfimages", "-png """ & pdf & """ " & strRoot)
         If Not File.Exists(strRoot & "-000.png") Then Return Nothing
-        Return New Bitmap(strRoot & "-000.png")
+        Using bmp As New Bitmap(strRoot & "-000.png")
+            Return New Bitmap(bmp)
+        End Using
     End Function
 
     ''' <summary>Runs a program and returns what it wrote.</summary>

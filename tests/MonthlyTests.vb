@@ -69,6 +69,8 @@ Public Class MonthlyTests
                           m.dgv1.BeginEdit(True)
                           m.dgv1.EditingControl.Text = "1500"
                           m.dgv1.EndEdit()
+                          ' Leaves the cell, as a click elsewhere would (else Mono fails at the end of the run).
+                          m.dgv1.CurrentCell = Nothing
                           got.Add(String.Join("|", m.dgv1(2, 1).Value, m.dgv1(13, 1).Value, m.txtMth2.Text, m.txtTMth2.Text, m.txtPMth2.Text, m.txtPMth12.Text))
                           m.txtStartBalance.Text = "2000"
                           CallPrivate(m.txtStartBalance, "OnLeave", EventArgs.Empty)
@@ -103,12 +105,19 @@ Public Class MonthlyTests
     <Fact>
     Public Sub ExportSummaryWritesPlainNumbersAndOpensTheFile()
         Dim strCsv As String = Path.Combine(Path.GetTempPath, UniqueName() & ".csv")
+        ' The viewer xdg-open finds for a .csv (through run-mailcap) copies it, to show it was opened.
+        Dim strMailcap As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".mailcap")
+        File.WriteAllText(strMailcap, "text/csv; cp %s " & strCsv & ".opened" & vbLf)
         Using a As New Answerer
             a.PickFile(strCsv).Reply("open the file just created", "Yes")
-            InSummary(MakeBudget("Home", Household), a, Sub(m) m.btnExport.PerformClick())
+            Try
+                InSummary(MakeBudget("Home", Household), a, Sub(m) m.btnExport.PerformClick())
+                WaitFor(Function() File.Exists(strCsv & ".opened"))
+            Finally
+                File.Delete(strMailcap)
+            End Try
             Assert.Equal({"Description,Jan,Feb,Mar,Apr,May,Jun,Jul,Aug,Sep,Oct,Nov,Dec", "Household" & New String(","c, 12),
                           "Rent" & String.Concat(Enumerable.Repeat(",-1200", 12)), "Salary" & String.Concat(Enumerable.Repeat(",2000", 12))}, File.ReadAllLines(strCsv))
-            Assert.Contains(a.Seen, Function(s) s.Contains("open the file just created"))
             Assert.Empty(a.Unexpected)
         End Using
     End Sub
@@ -159,6 +168,7 @@ Public Class MonthlyTests
                 colours.Add(bmp.GetPixel(x, y))
             Next
         Next
+        bmp.Dispose()
         Assert.True(colours.Count > 5)
     End Sub
 
@@ -259,16 +269,17 @@ Public Class MonthlyTests
 
     ''' <summary>
     ''' Loads the items into the monthly summary with the year starting at month calendar, zeroes
-    ''' blank and no thousands separators; returns each item's months and total, and the headers
+    ''' blank, no thousands separators and spending negative; returns each item's months and total, and the headers
     ''' of the first, seventh and last month.
     ''' </summary>
     Private Shared Function Booked(calendar As String, ParamArray lines() As String) As Dictionary(Of String, String)
-        Dim saved() As Object = {strCurrentFileName, glbCalendarType, blnShowZeroes, blnShowCommas}
+        Dim saved() As Object = {strCurrentFileName, glbCalendarType, blnShowZeroes, blnShowCommas, blnIncomeNegative}
         Dim rows As New Dictionary(Of String, String)
         strCurrentFileName = MakeBudget("Rules", {"00001,Household,Heading"}.Concat(lines).ToArray)
         glbCalendarType = calendar
         blnShowZeroes = False
         blnShowCommas = False
+        blnIncomeNegative = False
         Try
             Using m As New frmMonthly
                 m.Show()
@@ -278,7 +289,7 @@ Public Class MonthlyTests
                 rows("headers") = String.Join("|", m.dgv1.Columns(1).HeaderText, m.dgv1.Columns(7).HeaderText, m.dgv1.Columns(12).HeaderText)
             End Using
         Finally
-            strCurrentFileName = saved(0) : glbCalendarType = saved(1) : blnShowZeroes = saved(2) : blnShowCommas = saved(3)
+            strCurrentFileName = saved(0) : glbCalendarType = saved(1) : blnShowZeroes = saved(2) : blnShowCommas = saved(3) : blnIncomeNegative = saved(4)
         End Try
         Return rows
     End Function
