@@ -246,6 +246,7 @@ Public Class MonthlyTests
             "00006,Every6Weeks,Spend,90,Weekly,6,,1,12,::::::::::::",
             "00007,FiveDaysAWeek,Spend,4,Daily,0,5,1,6,::::::::::::",
             "00008,Every10Days,Spend,30,Daily,10,,1,12,::::::::::::")
+        Assert.Equal("", rows("messages"))
         Assert.Equal("||-600||||||||||-600", rows("Yearly"))
         Assert.Equal("|-100|||-100|||-100|||-100||-400", rows("Every3Months"))
         Assert.Equal("1|||||||||||12|13", rows("GivenMonths"))
@@ -261,6 +262,7 @@ Public Class MonthlyTests
         Dim rows As Dictionary(Of String, String) = Booked("7",
             "00002,FirstHalf,Spend,100,Monthly,1,,1,6,::::::::::::",
             "00003,Every10Days,Spend,30,Daily,10,,1,12,::::::::::::")
+        Assert.Equal("", rows("messages"))
         Assert.Equal("Jul|Jan|Jun", rows("headers"))
         Assert.Equal("-100|-100|-100|-100|-100|-100|||||||-600", rows("FirstHalf"))
         Assert.Equal("-90", rows("Every10Days").Split("|"c)(6))
@@ -270,7 +272,7 @@ Public Class MonthlyTests
     ''' <summary>
     ''' Loads the items into the monthly summary with the year starting at month calendar, zeroes
     ''' blank, no thousands separators and spending negative; returns each item's months and total, and the headers
-    ''' of the first, seventh and last month.
+    ''' of the first, seventh and last month, and the messages shown.
     ''' </summary>
     Private Shared Function Booked(calendar As String, ParamArray lines() As String) As Dictionary(Of String, String)
         Dim saved() As Object = {strCurrentFileName, glbCalendarType, blnShowZeroes, blnShowCommas, blnIncomeNegative}
@@ -281,8 +283,9 @@ Public Class MonthlyTests
         blnShowCommas = False
         blnIncomeNegative = False
         Try
-            Using m As New frmMonthly
+            Using a As New Answerer, m As New frmMonthly
                 m.Show()
+                rows("messages") = String.Join("|", a.Unexpected)
                 For r As Integer = 1 To m.dgv1.RowCount - 1
                     rows(m.dgv1(0, r).Value) = Cells(m, r).Substring(Len(m.dgv1(0, r).Value) + 1)
                 Next
