@@ -225,7 +225,7 @@ Public Class frmReportDetail
                     ' column. Transaction rows leave that column empty and write the amount after
                     ' the description.
                     If strPO = "" Then
-                        strDate = strDate & strItemNo
+                        strDate = strDate & strItemNo.Replace(",", "")
 
                         strDate = strDate & strPO + ","                         'No PO number
 
@@ -273,6 +273,8 @@ Public Class frmReportDetail
                     ' Shell execution opens the file with whatever program is associated with its
                     ' extension.
                     strExcelInfo.UseShellExecute = True
+                    ' Mono cannot hand a document to the shell, so there xdg-open is asked to open it.
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then strExcelInfo.Arguments = """" & strExcelInfo.FileName & """" : strExcelInfo.FileName = "xdg-open"
                     System.Diagnostics.Process.Start(strExcelInfo)
                 End If
 
@@ -433,8 +435,9 @@ Public Class frmReportDetail
             'Start this for month 0 + start month and end month as on the user screen
             strDesc1 = Strings.Left(dgvTrans.Item(0, intD).Value.ToString, 2)           'Month number
 
-            ' Month numbers here are 0 to 11, the same scale as intStartMonthNo and intEndMonthNo.
-            If CInt(strDesc1) >= intStartMonthNo And CDbl(strDesc1) <= intEndMonthNo Then
+            ' Month numbers here are calendar months 0 to 11; intStartMonthNo and intEndMonthNo are
+            ' positions in the budget year, which starts at month glbCalendarType.
+            If (CInt(strDesc1) + 13 - glbCalendarType) Mod 12 >= intStartMonthNo And (CInt(strDesc1) + 13 - glbCalendarType) Mod 12 <= intEndMonthNo Then
                 strWork = dgvTrans.Item(7, intD).Value.ToString.PadRight(5)                        'PO and key to Lookup table
 
                 ' The PO in column 7, padded to five, is compared with the first five characters
