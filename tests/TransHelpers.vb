@@ -2,7 +2,7 @@
 Public Module TransHelpers
 
     ''' <summary>A new folder holding Budget.cfg (a Rent spend and a Salary income) and, if given, Budget.trx.</summary>
-    Public Function MakeBudget(ParamArray trxLines() As String) As String
+    Public Function MakeTransBudget(ParamArray trxLines() As String) As String
         Dim strDir As String = Directory.CreateDirectory(Path.Combine(StorageRoot, "trans" & Guid.NewGuid.ToString("N").Substring(0, 8))).FullName
         WriteEncrypted(Path.Combine(strDir, "Budget.cfg"), {"Budget for Test;0;Pword=;00003", "00001,Household,Heading",
                        "00002,Rent,Spend,1200,Monthly,0,0,1,12,::::::::::::", "00003,Salary,Income,3000,Monthly,0,0,1,12,::::::::::::"})
@@ -104,7 +104,7 @@ Public Module TransHelpers
     End Function
 
     ''' <summary>A click on a cell of a grid, as the program handles it.</summary>
-    Public Sub ClickCell(frm As Form, strGrid As String, intCol As Integer, intRow As Integer)
+    Public Sub ClickTransCell(frm As Form, strGrid As String, intCol As Integer, intRow As Integer)
         CallPrivate(frm, strGrid & "_CellClick", Nothing, New DataGridViewCellEventArgs(intCol, intRow))
     End Sub
 End Module

@@ -3,7 +3,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub WeekDetailsShowsSavedActualsByCalendarMonth()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
         Using a As New Answerer
             WithBudget(strDir, a, Sub(f)
                                       OnWeekDetails(f, a, Sub(w)
@@ -16,7 +16,7 @@ Public Class TransTests
                                                                                                     Assert.Equal(CStr(w.dgv1(2, 2).Value).Substring(0, 5), e.cboDate.Items(0))
                                                                                                     Assert.Equal({"March rent"}, Column(e.dgv2, 3))
                                                                                                 End Sub)
-                                                              ClickCell(w, "dgv1", 2, 2)
+                                                              ClickTransCell(w, "dgv1", 2, 2)
                                                           End Sub)
                                   End Sub, "7")
         End Using
@@ -26,13 +26,13 @@ Public Class TransTests
     Private Sub OnMarch(f As frmItems, a As Answerer, act As Action(Of frmEnterSpendDetails))
         OnWeekDetails(f, a, Sub(w)
                                 Later(a, act, True)
-                                ClickCell(w, "dgv1", 0, 2)
+                                ClickTransCell(w, "dgv1", 0, 2)
                             End Sub)
     End Sub
 
     ''' <summary>Picks a budget item, then types date, description and value and presses OK.</summary>
     Private Sub Enter(e As frmEnterSpendDetails, intItemRow As Integer, strDate As String, strDesc As String, strValue As String)
-        ClickCell(e, "dgv1", 1, intItemRow)
+        ClickTransCell(e, "dgv1", 1, intItemRow)
         e.cboDate.Text = strDate
         e.txtDescription.Text = strDesc
         e.txtValue.Text = strValue
@@ -41,16 +41,16 @@ Public Class TransTests
 
     <Fact>
     Public Sub EnterChangeRemoveAndSaveTransactions()
-        Dim strDir As String = MakeBudget()
+        Dim strDir As String = MakeTransBudget()
         Using a As New Answerer
             a.Reply("Information has been saved", "OK")
             WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
                                                            Enter(e, 1, "05/03", "March rent", "1200")
                                                            Enter(e, 2, "15/03", "Pay", "3000")
-                                                           ClickCell(e, "dgv2", 0, 0)
+                                                           ClickTransCell(e, "dgv2", 0, 0)
                                                            e.txtValue.Text = "1250"
                                                            e.btnOK.PerformClick()
-                                                           ClickCell(e, "dgv2", 0, 1)
+                                                           ClickTransCell(e, "dgv2", 0, 1)
                                                            e.btnRemove.PerformClick()
                                                            e.btnSave.PerformClick()
                                                            e.btnExit.PerformClick()
@@ -61,7 +61,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub RestoreUndoesAndExitAsksToSave()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
         Using a As New Answerer
             a.Reply("Do you want to save the changes", "Yes")
             WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
@@ -79,7 +79,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub SavedTransactionsAreShownAfterRestart()
-        Dim strDir As String = MakeBudget()
+        Dim strDir As String = MakeTransBudget()
         Using a As New Answerer
             a.Reply("Save to the existing file name", "Yes").Reply("Information has been saved", "OK")
             WithBudget(strDir, a, Sub(f)
@@ -129,21 +129,21 @@ Public Class TransTests
 
     <Fact>
     Public Sub BankFileRowsBecomeTransactionsOneOrSeveral()
-        Dim strDir As String = MakeBudget()
+        Dim strDir As String = MakeTransBudget()
         Using a As New Answerer
             a.Reply("accept the default description", "No").Reply("Information has been saved", "OK")
             WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
                                                            LocateBankFile(e, a, "05/03/2024,-45.20,Supermarket", "02/04/2024,-10.00,April", "12/03/2024,-30.00,Fuel", "20/03/2024,-8.50,Chemist")
                                                            Assert.Equal({"05/03/2024", "12/03/2024", "20/03/2024"}, Column(e.dgv3, 0))
-                                                           ClickCell(e, "dgv1", 1, 1)
-                                                           ClickCell(e, "dgv3", 0, 0)
+                                                           ClickTransCell(e, "dgv1", 1, 1)
+                                                           ClickTransCell(e, "dgv3", 0, 0)
                                                            Assert.Equal({"05/03", "Supermarket", "45.20"}, {e.cboDate.Text, e.txtDescription.Text, e.txtValue.Text})
                                                            e.btnOK.PerformClick()
-                                                           ClickCell(e, "dgv1", 1, 1)
+                                                           ClickTransCell(e, "dgv1", 1, 1)
                                                            e.ckbMulti.Checked = True
                                                            e.dgv3.Rows(0).Selected = True
                                                            e.dgv3.Rows(1).Selected = True
-                                                           ClickCell(e, "dgv3", 0, 1)
+                                                           ClickTransCell(e, "dgv3", 0, 1)
                                                            e.btnOK.PerformClick()
                                                            Assert.Empty(Column(e.dgv3, 0))
                                                            Assert.Equal({"Supermarket", "Fuel", "Chemist"}, Column(e.dgv2, 3))
@@ -156,7 +156,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub BankFileDatesDayFirstUnlessAMonthPasses12AndClosingReturnsNoFile()
-        Dim strDir As String = MakeBudget()
+        Dim strDir As String = MakeTransBudget()
         Using a As New Answerer
             a.Reply("Information has been saved", "OK")
             WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
@@ -175,7 +175,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub StartNewYearClearsTransactions()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
         Dim dblActual As Double = -1
         Using a As New Answerer
             a.Reply("delete the transactions", "Yes")
@@ -215,7 +215,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub SaveAsNewNameTakesTheTransactions()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
         SaveAs(strDir, "New.cfg")
         Assert.Equal({"02,05/03,Household,Rent,March rent,Spend,1200.00,00002"}, ReadEncrypted(Path.Combine(strDir, "a", "b", "New.trx")))
         Assert.True(File.Exists(Path.Combine(strDir, "Budget.trx")))
@@ -223,7 +223,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub SaveAsOverAnotherBudgetReplacesItsTransactionsOnly()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
         Dim strOther As String = Path.Combine(strDir, "a", "b", "Other")
         Directory.CreateDirectory(Path.Combine(strDir, "a", "b"))
         File.Copy(Path.Combine(strDir, "Budget.cfg"), strOther & ".cfg")
@@ -235,7 +235,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub SavingAgainDoesNotAddTheActualsAgain()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
         Dim dblActual As Double = -1
         Using a As New Answerer
             a.Reply("Information has been saved", "OK").Reply("Information has been saved", "OK")
@@ -244,7 +244,7 @@ Public Class TransTests
                                                                   m.btnEnterDetails.PerformClick()
                                                                   dblActual = m.FindActual("2", "Rent")
                                                               End Sub)
-                                      Later(Of frmWeekDtls)(a, Sub(w) ClickCell(w, "dgv1", 0, 2))
+                                      Later(Of frmWeekDtls)(a, Sub(w) ClickTransCell(w, "dgv1", 0, 2))
                                       Later(Of frmEnterSpendDetails)(a, Sub(e)
                                                                             e.btnSave.PerformClick()
                                                                             e.btnSave.PerformClick()
@@ -258,7 +258,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub TransactionsReadAndSavedWithForwardSlashPaths()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
         Using a As New Answerer
             a.Reply("Information has been saved", "OK")
             WithBudget(strDir, a, Sub(f)
@@ -266,7 +266,7 @@ Public Class TransTests
                                       strCurrentTransFileName = Path.Combine(strDir, "Budget.trx")
                                       LoadDGVTrans()
                                       Assert.Equal(2, dgvTrans.RowCount)
-                                      Later(Of frmWeekDtls)(a, Sub(w) ClickCell(w, "dgv1", 0, 2))
+                                      Later(Of frmWeekDtls)(a, Sub(w) ClickTransCell(w, "dgv1", 0, 2))
                                       Later(Of frmEnterSpendDetails)(a, Sub(e)
                                                                             Enter(e, 2, "15/03", "Pay", "3000")
                                                                             e.btnSave.PerformClick()
@@ -282,7 +282,7 @@ Public Class TransTests
 
     <Fact>
     Public Sub CorruptTransactionsFileIsDeleted()
-        Dim strDir As String = MakeBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,notanumber")
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,notanumber")
         Using a As New Answerer
             a.Reply("Transaction file is corrupt", "OK")
             WithBudget(strDir, a, Sub(f) Assert.Equal(1, dgvTrans.RowCount))
