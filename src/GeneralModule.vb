@@ -554,7 +554,7 @@ Module GeneralModule
         Dim strGroup As String = ""
         Dim strValPassword As String = ""
         Dim strArr2() As String
-        strArr2 = Split(passFileName, "\")
+        strArr2 = Split(passFileName.Replace("/", "\"), "\")
         If strArr2.Length < 3 Then
             MsgBox("Folder path cannot be determined. File cannot be read.")
             Return blnOpenBalanceFound

@@ -46,6 +46,7 @@ Public Class frmCalendar
             cboMonth.Text = glbCalendarType
         End If
 
+        dgvMonths.Rows.Add()
         Display_Months_In_Grid()
         blnLoad = False
     End Sub

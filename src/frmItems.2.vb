@@ -174,7 +174,7 @@ Partial Public Class frmItems
         Dim Arr() As String
         Dim intPathLoop As Integer
 
-        Arr = Split(passFileName, "\")
+        Arr = Split(passFileName.Replace("/", "\"), "\")
 
         ' Needs at least drive, folder and file name: C:\Budget.cfg splits into 2 parts and is
         ' refused, while C:\B\Budget.cfg gives 3.
@@ -444,7 +444,9 @@ Partial Public Class frmItems
         txtDesc.Text = ""
         cboType.Text = "Spend"
         txtAmt.Text = ""
-        cboPeriod.Text = ""
+        RemoveHandler cboPeriod.SelectedIndexChanged, AddressOf cboPeriod_SelectedIndexChanged
+        cboPeriod.SelectedIndex = -1
+        AddHandler cboPeriod.SelectedIndexChanged, AddressOf cboPeriod_SelectedIndexChanged
         cboDaysPerWeek.Text = ""
         nudRepeat.Value = 1
         nudStartMonth.Value = 1

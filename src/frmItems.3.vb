@@ -89,12 +89,12 @@ Partial Public Class frmItems
                 blnUpdateExisting = False
                 blnNoAction = False
 
-                ' Case-insensitive match against column 0. Only the first match prompts. Yes makes
-                ' UpdateRow replace the row at intBefore. No sets blnNoAction, so UpdateRow adds
-                ' nothing and clears the flag.
+                ' Case-insensitive match against the description in column 1. Only the first match
+                ' prompts. Yes makes UpdateRow replace the matching row. No sets blnNoAction, so
+                ' UpdateRow adds nothing and clears the flag.
                 Do While intCount < dgv1.Rows.Count
                     Dim checkAgainst As String = LCase(txtDesc.Text)
-                    If checkAgainst = LCase(dgv1(0, intCount).Value) Then
+                    If checkAgainst = LCase(dgv1(1, intCount).Value) Then
                         Select Case MsgBox("Already exists in table. Do you want to replace entry?", MsgBoxStyle.YesNo)
                             Case MsgBoxResult.Yes
                                 blnNoAction = False
@@ -102,6 +102,7 @@ Partial Public Class frmItems
                                 blnNew = False
                                 blnItemBefore = False
                                 blnUpdateExisting = True
+                                intBefore = intCount
                                 Exit Do
                             Case Else
                                 blnNoAction = True
@@ -239,7 +240,7 @@ Partial Public Class frmItems
                     blnNoAction = False
 
                     ' Here the match is on the description in column 1. Yes switches UpdateRow to
-                    ' replacing the row at intBefore, and No sets blnNoAction.
+                    ' replacing the matching row, and No sets blnNoAction.
                     Do While intCount < Me.dgv1.Rows.Count
                         Dim checkItemAgainst As String = LCase(txtDesc.Text)
                         If checkItemAgainst = LCase(dgv1(1, intCount).Value) Then
@@ -250,6 +251,7 @@ Partial Public Class frmItems
                                     blnNew = False
                                     blnItemBefore = False
                                     blnUpdateExisting = True
+                                    intBefore = intCount
                                     Exit Do
                                 Case Else
                                     blnNoAction = True

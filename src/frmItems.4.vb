@@ -89,7 +89,7 @@ Partial Public Class frmItems
       'Get the path for the nominated file
       Dim strPath As String = ""
       Dim P As Int32 = 0
-      Dim lines As String() = Split(strFileName, "\")
+      Dim lines As String() = Split(strFileName.Replace("/", "\"), "\")
 
       ' The path must split into at least three parts on backslashes. For example,
       ' "C:\Budgets\Budget.cfg" gives 3 parts and is saved, while "C:\Budget.cfg" gives 2 and the
@@ -307,6 +307,11 @@ Partial Public Class frmItems
       End If
    End Sub
 
+   Private Sub dgv1_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgv1.ColumnHeaderMouseClick
+      ' Mono raises no CellContentClick for a header, only this; the same rule then applies
+      dgv1_CellContentClick(sender, New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
+   End Sub
+
    Private Sub dgv1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgv1.CellMouseClick
       ClearIncreaseAllBy()
 
@@ -373,10 +378,10 @@ Partial Public Class frmItems
                cboType.Text = dgv1.Item(2, intBefore).Value
                txtAmt.Text = dgv1.Item(3, intBefore).Value
                cboPeriod.Text = dgv1.Item(4, intBefore).Value
-               nudRepeat.Text = dgv1.Item(5, intBefore).Value
+               nudRepeat.Value = dgv1.Item(5, intBefore).Value
                cboDaysPerWeek.Text = dgv1.Item(6, intBefore).Value
-               nudStartMonth.Text = dgv1.Item(7, intBefore).Value
-               nudEndMonth.Text = dgv1.Item(8, intBefore).Value
+               nudStartMonth.Value = dgv1.Item(7, intBefore).Value
+               nudEndMonth.Value = dgv1.Item(8, intBefore).Value
                ' Column 9 must split into at least 12 parts, one for each monthly amount box.
                strArray = Split(dgv1.Item(9, intBefore).Value, ":")
                txtAmt1.Text = GeneralModule.FormatCell(strArray(0))

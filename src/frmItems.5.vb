@@ -181,9 +181,6 @@ Partial Public Class frmItems
 
         strOriginalstoragefolder = ""
         If glbDefaultFolder <> "" Then
-            ' Strips the old folder prefix from the current file name. Replace is case-sensitive
-            ' and removes every occurrence of the folder text.
-            strCurrentFileName = strCurrentFileName.Replace(glbDefaultFolder, "")
             strOriginalstoragefolder = glbDefaultFolder
         End If
         If glbDefaultFolder <> "" Then
@@ -191,6 +188,9 @@ Partial Public Class frmItems
         End If
         If FBD1.ShowDialog() = DialogResult.OK Then
             glbDefaultFolder = FBD1.SelectedPath
+            ' A file in the old folder moves with the .cfg files copied below. Replace is
+            ' case-sensitive.
+            If strOriginalstoragefolder <> "" Then strCurrentFileName = strCurrentFileName.Replace(strOriginalstoragefolder, glbDefaultFolder)
             Call Save_Settings_Folder(glbDefaultFolder)
             ' Paths are compared without case because Windows paths are case-insensitive. The .cfg
             ' files are only copied when the folder really changes.

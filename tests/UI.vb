@@ -53,7 +53,7 @@ Public Class Answerer
     ''' <summary>A file dialog gets the path typed into its name box and is accepted.</summary>
     Public Function PickFile(path As String) As Answerer
         rules.Add(Function(f)
-                      If f.GetType.Name <> "FileDialogForm" Then Return False
+                      If Not TypeOf f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f) Is FileDialog Then Return False
                       Dim box = Controls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                       box.Text = path
                       Return ClickButton(f, "Open") OrElse ClickButton(f, "Save")
@@ -75,6 +75,9 @@ Public Class Answerer
                 Continue For
             End If
             handled.Add(f)
+            ' A common dialog shows the same form again each time it is opened.
+            Dim shown As Form = f
+            AddHandler f.VisibleChanged, Sub() If Not shown.Visible Then handled.Remove(shown)
             Seen.Add(strText)
             If Echo Then Console.WriteLine(strText) : Console.Out.Flush()
         Next
