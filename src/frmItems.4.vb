@@ -91,7 +91,7 @@ Partial Public Class frmItems
       Dim P As Int32 = 0
       Dim lines As String() = Split(strFileName.Replace("/", "\"), "\")
 
-      ' The path must split into at least three parts on backslashes. For example,
+      ' The path must split into at least three parts on backslashes (or slashes). For example,
       ' "C:\Budgets\Budget.cfg" gives 3 parts and is saved, while "C:\Budget.cfg" gives 2 and the
       ' plain "Budget.cfg" default gives 1, and both are refused here.
       If lines.Length < 3 Then
