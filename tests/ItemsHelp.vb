@@ -8,7 +8,7 @@ Public Module ItemsHelp
     Public ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(StorageRoot, "budgets")).FullName
 
     ''' <summary>Writes lines as a budget file encrypted by the program, and returns its path.</summary>
-    Public Function MakeBudget(name As String, ParamArray lines() As String) As String
+    Public Function MakeItemsBudget(name As String, ParamArray lines() As String) As String
         Dim strPlain As String = Path.Combine(Folder, name & ".txt")
         File.WriteAllText(strPlain, String.Join(vbCrLf, lines) & vbCrLf)
         Dim strCfg As String = Path.Combine(Folder, name & ".cfg")
@@ -80,7 +80,7 @@ Public Module ItemsHelp
     End Sub
 
     ''' <summary>A column of the grid, top to bottom.</summary>
-    Public Function Column(f As frmItems, col As Integer) As String()
+    Public Function ItemsColumn(f As frmItems, col As Integer) As String()
         Return f.dgv1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(col).Value)).ToArray
     End Function
 

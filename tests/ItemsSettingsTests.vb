@@ -120,7 +120,7 @@ Public Class ItemsSettingsTests
         Dim strLeft As String = Nothing
         Using a As New Answerer
             a.Reply("Passwords cannot contain the ';' character", "OK").Reply("Confirmed password is not the same as the new password", "OK")
-            Dim f As frmItems = OpenItems(a, MakeBudget("Unlocked", Ann))
+            Dim f As frmItems = OpenItems(a, MakeItemsBudget("Unlocked", Ann))
             a.OnForm(Of frmPasswords)(Sub(p) p.BeginInvoke(Sub()
                                                                TypeAndLeave(p.txtNewPassword, "a;b")
                                                                strLeft = p.txtNewPassword.Text
@@ -151,10 +151,10 @@ Public Class ItemsSettingsTests
 
     <Fact>
     Public Sub CombineBudgetFilesAddsTheirRowsAndSumsOpeningBalances()
-        Dim strFirst As String = MakeBudget("Combine1", "Budget for Ann;20;Pword=;00001", "00001,Gas,Spend,50,Monthly,1,,1,12,::::::::::::")
-        Dim strSecond As String = MakeBudget("Combine2", "Budget for Bob;30;Pword=;00002", "00001,Cars,Heading", "00002,Fuel,Spend,60,Weekly,1,,1,12,::::::::::::")
+        Dim strFirst As String = MakeItemsBudget("Combine1", "Budget for Ann;20;Pword=;00001", "00001,Gas,Spend,50,Monthly,1,,1,12,::::::::::::")
+        Dim strSecond As String = MakeItemsBudget("Combine2", "Budget for Bob;30;Pword=;00002", "00001,Cars,Heading", "00002,Fuel,Spend,60,Weekly,1,,1,12,::::::::::::")
         Using a As New Answerer
-            Dim f As frmItems = OpenItems(a, MakeBudget("Combine0", Ann))
+            Dim f As frmItems = OpenItems(a, MakeItemsBudget("Combine0", Ann))
             a.Reply("Combining Budget files does not combine", "OK").PickFile(strFirst).PickFile(strSecond).PickFile(strFirst)
             a.OnForm(Of frmFiles)(Sub(ff) ff.BeginInvoke(Sub()
                                                              ff.btnAddFile.PerformClick()
@@ -166,7 +166,7 @@ Public Class ItemsSettingsTests
                                                              ff.btnUpdate.PerformClick()
                                                          End Sub))
             f.CombineBudgetFilesToolStripMenuItem.PerformClick()
-            Assert.Equal({"Household", "Rent", "Gas", "Cars", "Fuel"}, Column(f, 1))
+            Assert.Equal({"Household", "Rent", "Gas", "Cars", "Fuel"}, ItemsColumn(f, 1))
             Assert.Equal("300", f.txtOpeningBalance.Text)
             a.Reply("Combining Budget files does not combine", "OK").OnForm(Of frmFiles)(Sub(ff) ff.btnExit.PerformClick())
             f.CombineBudgetFilesToolStripMenuItem.PerformClick()

@@ -4,7 +4,7 @@ Public Class ItemsTests
     Private ReadOnly Rent As String = "00002,Rent,Spend,300,Weekly,2,,1,12,::::::::::::"
 
     Private Function Household(name As String) As String
-        Return MakeBudget(name, Header, "00001,Household,Heading", Rent, "00003,Pay,Income,900,Monthly,1,,1,12,::::::::::::")
+        Return MakeItemsBudget(name, Header, "00001,Household,Heading", Rent, "00003,Pay,Income,900,Monthly,1,,1,12,::::::::::::")
     End Function
 
     <Fact>
@@ -12,7 +12,7 @@ Public Class ItemsTests
         Dim strNew As String = Path.Combine(Folder, "Renamed.cfg")
         Using a As New Answerer
             Dim f As frmItems = OpenItems(a, Household("Open"))
-            Assert.Equal({"Household", "Rent", "Pay"}, Column(f, 1))
+            Assert.Equal({"Household", "Rent", "Pay"}, ItemsColumn(f, 1))
             Assert.Equal("Ann", f.txtFor.Text)
             Assert.Equal("250", f.txtOpeningBalance.Text)
             SaveAs(f, a, strNew)
@@ -106,16 +106,16 @@ Public Class ItemsTests
             f.btnInsert.PerformClick()
             Fill(f, "X", "Spend", "4")
             f.btnUpdate.PerformClick()
-            Assert.Equal({"A", "X", "B", "C"}, Column(f, 1))
+            Assert.Equal({"A", "X", "B", "C"}, ItemsColumn(f, 1))
             ClickRow(f, 1)
             f.btnUp.PerformClick()
-            Assert.Equal({"X", "A", "B", "C"}, Column(f, 1))
+            Assert.Equal({"X", "A", "B", "C"}, ItemsColumn(f, 1))
             f.btnDown.PerformClick()
             f.btnDown.PerformClick()
-            Assert.Equal({"A", "B", "X", "C"}, Column(f, 1))
+            Assert.Equal({"A", "B", "X", "C"}, ItemsColumn(f, 1))
             f.dgv1.Rows(0).Selected = True
             f.btnDelete.PerformClick()
-            Assert.Equal({"B", "C"}, Column(f, 1))
+            Assert.Equal({"B", "C"}, ItemsColumn(f, 1))
             ClickRow(f, 1)
             Assert.Equal("C", f.txtDesc.Text)
             f.btnClear.PerformClick()
@@ -142,7 +142,7 @@ Public Class ItemsTests
             Forget()
             f.Close()
             f = OpenItems(a, strCfg)
-            Assert.Equal({"Household", "Rent", "Pay"}, Column(f, 1))
+            Assert.Equal({"Household", "Rent", "Pay"}, ItemsColumn(f, 1))
             Assert.Equal("4", f.dgv1(5, 1).Value)
             Assert.Equal("6", f.dgv1(8, 1).Value)
             Assert.Empty(a.Unexpected)
@@ -158,10 +158,10 @@ Public Class ItemsTests
             f.txtDesc.Text = "rent"
             a.Reply("Already exists in table", "Yes").Reply("Already exists in table", "Yes")
             f.btnUpdate.PerformClick()
-            Assert.Equal({"Household", "rent", "Pay"}, Column(f, 1))
+            Assert.Equal({"Household", "rent", "Pay"}, ItemsColumn(f, 1))
             Assert.Equal("Income", f.dgv1(2, 1).Value)
             AddItem(f, "HOUSEHOLD", "Heading")
-            Assert.Equal({"HOUSEHOLD", "rent", "Pay"}, Column(f, 1))
+            Assert.Equal({"HOUSEHOLD", "rent", "Pay"}, ItemsColumn(f, 1))
             Assert.Equal(2, a.Seen.Where(Function(s) s.StartsWith("Already exists")).Count)
             Assert.Empty(a.Unexpected)
             f.Close()
@@ -174,7 +174,7 @@ Public Class ItemsTests
             Dim f As frmItems = NewItems(a)
             AddItem(f, "Gas", "Spend", "50", "Monthly")
             AddItem(f, "Water", "Spend", "30", "Monthly")
-            Assert.Equal({"Monthly", "Monthly"}, Column(f, 4))
+            Assert.Equal({"Monthly", "Monthly"}, ItemsColumn(f, 4))
             Assert.Empty(a.Unexpected)
             f.Close()
         End Using
@@ -242,21 +242,21 @@ Public Class ItemsTests
     <Fact>
     Public Sub IncreaseBySpendIncomeOrSelectedRowsRoundedOrNot()
         Using a As New Answerer
-            Dim f As frmItems = OpenItems(a, MakeBudget("Increase", Header, "00001,Food,Spend,47,Yearly,1,,1,12,::::::::::::",
+            Dim f As frmItems = OpenItems(a, MakeItemsBudget("Increase", Header, "00001,Food,Spend,47,Yearly,1,,1,12,::::::::::::",
                                                        "00002,Pay,Income,100,Monthly,1,,1,12,10::::::::::::", "00003,Fuel,Spend,20,Yearly,1,,1,12,::::::::::::"))
             f.btnIncreaseAllBy.PerformClick()
             f.txtIncreaseAllBy.Text = "10"
             f.chkIncSpend.Checked = True
             f.chkIncIncome.Checked = False
             f.btnIncreaseAllByOK.PerformClick()
-            Assert.Equal({"52", "100", "22"}, Column(f, 3))
+            Assert.Equal({"52", "100", "22"}, ItemsColumn(f, 3))
             f.btnIncreaseAllBy.PerformClick()
             f.txtIncreaseAllBy.Text = "5"
             f.chkIncSpend.Checked = False
             f.chkIncIncome.Checked = True
             f.chkIncreaseAllBy.Checked = False
             f.btnIncreaseAllByOK.PerformClick()
-            Assert.Equal({"52", "105", "22"}, Column(f, 3))
+            Assert.Equal({"52", "105", "22"}, ItemsColumn(f, 3))
             Assert.Equal("10.50::::::::::::", f.dgv1(9, 1).Value)
             f.dgv1.ClearSelection()
             f.dgv1.Rows(2).Selected = True
@@ -264,7 +264,7 @@ Public Class ItemsTests
             f.txtIncreaseAllBy.Text = "50"
             f.chkIncSel.Checked = True
             f.btnIncreaseAllByOK.PerformClick()
-            Assert.Equal({"52", "105", "33"}, Column(f, 3))
+            Assert.Equal({"52", "105", "33"}, ItemsColumn(f, 3))
             Assert.Empty(a.Unexpected)
             f.Close()
         End Using
@@ -298,13 +298,13 @@ Public Class ItemsTests
     <Fact>
     Public Sub ReadingTakesHeaderHeadingsAndItemsOfNineOrTenFields()
         Using a As New Answerer
-            Dim f As frmItems = OpenItems(a, MakeBudget("Format", "Home,Heading", "00004,Rent,Spend,300,Weekly,2,,1,12,::::::::::::",
+            Dim f As frmItems = OpenItems(a, MakeItemsBudget("Format", "Home,Heading", "00004,Rent,Spend,300,Weekly,2,,1,12,::::::::::::",
                                                        "Pay,Income,900,Monthly,1,,1,12,::::::::::::"))
             Assert.Equal("XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX", f.txtFor.Text)
             Assert.Equal("0", f.txtOpeningBalance.Text)
-            Assert.Equal({"", "00004", ""}, Column(f, 0))
-            Assert.Equal({"Home", "Rent", "Pay"}, Column(f, 1))
-            Assert.Equal({"Heading", "Spend", "Income"}, Column(f, 2))
+            Assert.Equal({"", "00004", ""}, ItemsColumn(f, 0))
+            Assert.Equal({"Home", "Rent", "Pay"}, ItemsColumn(f, 1))
+            Assert.Equal({"Heading", "Spend", "Income"}, ItemsColumn(f, 2))
             Assert.Equal(3, f.dgv1.Rows(0).Cells.Cast(Of DataGridViewCell).Count(Function(c) c.Value IsNot Nothing))
             Assert.True(f.dgv1(1, 0).Style.Font.Bold)
             Assert.Equal("900", f.dgv1(3, 2).Value)
@@ -316,7 +316,7 @@ Public Class ItemsTests
 
     Public Shared Sub WrongFieldCount()
         Using a As New Answerer
-            OpenItems(a, MakeBudget("Wrong" & Process.GetCurrentProcess.Id, "Budget for Ann;0;Pword=;00001", "00001,Rent,Spend,300,Weekly"))
+            OpenItems(a, MakeItemsBudget("Wrong" & Process.GetCurrentProcess.Id, "Budget for Ann;0;Pword=;00001", "00001,Rent,Spend,300,Weekly"))
         End Using
     End Sub
 

@@ -146,6 +146,9 @@ Public Module UI
     ''' </summary>
     Public Function StartItems(answers As Answerer) As frmItems
         glbProgramDataFolder = StorageRoot
+        ' What a new process of the program starts with.
+        blnSaveItems = False
+        blnNewBudget = True
         Dim f As New frmItems
         f.Show()
         Application.DoEvents()
