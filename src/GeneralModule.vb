@@ -705,6 +705,20 @@ Module GeneralModule
     Private Declare Auto Function BitBlt Lib "gdi32.dll" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
     Private Const SRCCOPY As Integer = &HCC0020
 
+    ''' <summary>
+    ''' Mono's print preview has a toolbar whose Print button does nothing; there it prints the
+    ''' document, as the preview's Print button does on Windows (whose preview has no ToolBar).
+    ''' </summary>
+    Public Sub PrintButtonOfPreview(PassDialog As PrintPreviewDialog)
+        For Each tb As ToolBar In PassDialog.Controls.OfType(Of ToolBar)()
+            AddHandler tb.ButtonClick, Sub(sender, e)
+                                           If e.Button.ToolTipText <> "Print" Then Exit Sub
+                                           PassDialog.Document.PrintController = New StandardPrintController
+                                           PassDialog.Document.Print()
+                                       End Sub
+        Next
+    End Sub
+
     Public Sub PrintMyForm(ByVal MyForm As Form)
         m_PrintBitmap = GetFormImage(MyForm)
         m_PrintDocument = New PrintDocument

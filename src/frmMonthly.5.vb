@@ -290,6 +290,7 @@ Partial Public Class frmMonthly
     End Sub
 
     Private Sub PrintPreviewDialog1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewDialog1.Load
+        PrintButtonOfPreview(PrintPreviewDialog1)
 
     End Sub
 

@@ -1119,6 +1119,7 @@ test:
     End Sub
 
     Private Sub PrintPreviewDialog1_Load(sender As Object, e As EventArgs) Handles PrintPreviewDialog1.Load
+        PrintButtonOfPreview(PrintPreviewDialog1)
 
     End Sub
 End Class

@@ -97,10 +97,8 @@ Public Module MonthlyHelp
     End Sub
 
     ''' <summary>
-    ''' Answers the next print preview by printing it, answering the printer dialog with OK, and
-    ''' closing it. Mono's Print button in the preview only writes "do print here" (and its
-    ''' preview leaves the document printing to the preview), so this does what that button does
-    ''' on Windows.
+    ''' Answers the next print preview by clicking its Print button, answering the printer dialog
+    ''' with OK, and closing it.
     ''' </summary>
     Public Sub PrintFromPreview(a As Answerer)
         Within(Of PrintPreviewDialog)(a, Sub(p)
@@ -108,8 +106,9 @@ Public Module MonthlyHelp
                                                                    Shown.Insert(0, d)
                                                                    d.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
                                                                End Sub)
-                                             p.Document.PrintController = New Printing.StandardPrintController
-                                             p.Document.Print()
+                                             Dim tb As ToolBar = p.Controls.OfType(Of ToolBar).First
+                                             Dim btn As ToolBarButton = tb.Buttons.Cast(Of ToolBarButton).First(Function(b) b.ToolTipText = "Print")
+                                             CallPrivate(tb, "OnButtonClick", New ToolBarButtonClickEventArgs(btn))
                                          End Sub)
     End Sub
 
