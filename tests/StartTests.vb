@@ -39,14 +39,50 @@ Public Class StartTests
         Assert.DoesNotContain("Scenario returned", strOut)
     End Sub
 
-    <Fact>
-    Public Sub ShortcutAboutAndHelpFromTheMenus()
-        Dim strDesktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+    ''' <summary>
+    ''' Makes the help viewer a script that notes the file it is given, and returns where it notes
+    ''' it.
+    ''' </summary>
+    Private Function HelpViewer() As String
         Dim strViewed As String = Path.Combine(StorageRoot, "viewed.txt")
         Dim strViewer As String = Path.Combine(StorageRoot, "viewer.sh")
+        File.Delete(strViewed)
         File.WriteAllText(strViewer, "#!/bin/sh" & vbLf & "echo ""$@"" > " & strViewed & vbLf)
         Process.Start("chmod", "+x " & strViewer).WaitForExit()
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", strViewer)
+        Return strViewed
+    End Function
+
+    ''' <summary>The help file the viewer was given, once it has been started.</summary>
+    Private Function HelpShown(strViewed As String) As String
+        WaitFor(Function() File.Exists(strViewed) AndAlso File.ReadAllText(strViewed) <> "")
+        Return File.ReadAllText(strViewed).Trim
+    End Function
+
+    <Fact>
+    Public Sub HelpOnTheSummaryAndOnWhatIfShowsTheHelpPage()
+        Dim strViewed As String = HelpViewer()
+        Dim strChm As String = ""
+        Using a As New Answerer
+            InSummary(MakeBudget("Home", {"00001,Rent,Spend,100,Monthly,1,0,1,12,::::::::::::"}), a,
+                      Sub(m)
+                          m.mnuHelp.PerformClick()
+                          strChm = HelpShown(strViewed)
+                      End Sub)
+        End Using
+        Assert.True(File.Exists(strChm), strChm)
+        File.Delete(strViewed)
+        OnWhatIf(New Answerer, Sub(w)
+                                   w.mnuHelp.PerformClick()
+                                   strChm = HelpShown(strViewed)
+                               End Sub)
+        Assert.True(File.Exists(strChm), strChm)
+    End Sub
+
+    <Fact>
+    Public Sub ShortcutAboutAndHelpFromTheMenus()
+        Dim strDesktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Dim strViewed As String = HelpViewer()
         Using a As New Answerer
             a.Reply("open an existing budget", "No")
             a.Reply("Written by", "OK")
@@ -54,11 +90,10 @@ Public Class StartTests
             f.CreateDesktopIconToolStripMenuItem.PerformClick()
             f.AboutToolStripMenuItem.PerformClick()
             f.HelpToolStripMenuItem.PerformClick()
-            WaitFor(Function() File.Exists(strViewed))
             Assert.Contains("file:///" & Application.ExecutablePath.TrimStart("/"c), File.ReadAllText(Path.Combine(strDesktop, "SimpleBudget.url")))
             Assert.Equal(2, a.Seen.Count)
             Assert.Empty(a.Unexpected)
-            Dim strChm As String = File.ReadAllText(strViewed).Trim
+            Dim strChm As String = HelpShown(strViewed)
             Assert.True(File.Exists(strChm), strChm)
             f.Close()
         End Using
