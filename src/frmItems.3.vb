@@ -240,7 +240,8 @@ Partial Public Class frmItems
                     blnNoAction = False
 
                     ' Here the match is on the description in column 1. Yes switches UpdateRow to
-                    ' replacing the matching row, and No sets blnNoAction.
+                    ' replacing the matching row, which keeps its unique number, and No sets
+                    ' blnNoAction.
                     Do While intCount < Me.dgv1.Rows.Count
                         Dim checkItemAgainst As String = LCase(txtDesc.Text)
                         If checkItemAgainst = LCase(dgv1(1, intCount).Value) Then
@@ -252,6 +253,7 @@ Partial Public Class frmItems
                                     blnItemBefore = False
                                     blnUpdateExisting = True
                                     intBefore = intCount
+                                    txtUniqueNo.Text = dgv1(0, intCount).Value
                                     Exit Do
                                 Case Else
                                     blnNoAction = True

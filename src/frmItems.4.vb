@@ -55,12 +55,6 @@ Partial Public Class frmItems
                strFileName = strFileName & ".cfg"
             End If
 
-            'Set the global value Save the default file name
-            GeneralModule.strCurrentFileName = sfd1.FileName
-
-            'Update the filename on this form
-            txtFile.Text = GeneralModule.strCurrentFileName
-
             ' To override the new filename
             'New filename - check if it already exists
             If File.Exists(sfd1.FileName) Then
@@ -81,6 +75,12 @@ Partial Public Class frmItems
                   Exit Sub
                End If
             End If
+
+            'Set the global value Save the default file name
+            GeneralModule.strCurrentFileName = sfd1.FileName
+
+            'Update the filename on this form
+            txtFile.Text = GeneralModule.strCurrentFileName
          Else
             Exit Sub
          End If

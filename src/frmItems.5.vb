@@ -188,15 +188,18 @@ Partial Public Class frmItems
         End If
         If FBD1.ShowDialog() = DialogResult.OK Then
             glbDefaultFolder = FBD1.SelectedPath
-            ' A file in the old folder moves with the .cfg files copied below. Replace is
-            ' case-sensitive.
+            ' A file in the old folder moves with the .cfg and .trx files copied below. Replace
+            ' is case-sensitive.
             If strOriginalstoragefolder <> "" Then strCurrentFileName = strCurrentFileName.Replace(strOriginalstoragefolder, glbDefaultFolder)
+            strCurrentTransFileName = Replace(strCurrentFileName, ".cfg", ".trx")
+            txtFile.Text = strCurrentFileName
             Call Save_Settings_Folder(glbDefaultFolder)
             ' Paths are compared without case because Windows paths are case-insensitive. The .cfg
-            ' files are only copied when the folder really changes.
+            ' and .trx files are only copied when the folder really changes.
             If LCase(strOriginalstoragefolder) <> LCase(glbDefaultFolder) Then
                 If Directory.Exists(strOriginalstoragefolder) Then
                     CopyFilesOnlyWithWildCard(strOriginalstoragefolder, "*.cfg", glbDefaultFolder)
+                    CopyFilesOnlyWithWildCard(strOriginalstoragefolder, "*.trx", glbDefaultFolder)
                 End If
             End If
         Else

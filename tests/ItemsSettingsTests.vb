@@ -37,25 +37,29 @@ Public Class ItemsSettingsTests
 
     <Fact>
     Public Sub DefaultFolderTakesTheBudgetAlongAndCancelLeavesIt()
-        Dim strNew As String = Directory.CreateDirectory(Path.Combine(Folder, "Default")).FullName
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strNew As String = Directory.CreateDirectory(strDir & "New").FullName
+        Dim strOld As String = Get_Settings_Folder()
+        ' A start after the first keeps the folder set here.
+        Directory.CreateDirectory(Path.Combine(StorageRoot, "SimpleBudget"))
+        Save_Settings_Folder(Win(strDir))
         Using a As New Answerer
-            Dim f As frmItems = NewItems(a)
-            Dim strOld As String = glbDefaultFolder
-            Dialog(Of FolderBrowserDialog)(a, Sub(d) d.SelectedPath = strNew)
-            f.SetDefaultFolderToolStripMenuItem.PerformClick()
-            Assert.Equal(strNew & "\Budget.cfg", strCurrentFileName)
-            Assert.Equal(strNew, Get_Settings_Folder())
-            Dialog(Of FolderBrowserDialog)(a, Sub(d) d.SelectedPath = Folder, "cancelButton")
-            a.Reply("Do you want to clear the default folder", "No").Reply("This will save", "Yes")
-            f.SetDefaultFolderToolStripMenuItem.PerformClick()
-            Assert.Equal(strNew & "\Budget.cfg", strCurrentFileName)
-            f.btnSave.PerformClick()
-            Forget()
+            WithBudget(strDir, a, Sub(f)
+                                      Dialog(Of FolderBrowserDialog)(a, Sub(d) d.SelectedPath = strNew)
+                                      f.SetDefaultFolderToolStripMenuItem.PerformClick()
+                                      Assert.Equal(strNew & "\Budget.cfg", f.txtFile.Text)
+                                      Assert.Equal(strNew, Get_Settings_Folder())
+                                      Dialog(Of FolderBrowserDialog)(a, Sub(d) d.SelectedPath = Folder, "cancelButton")
+                                      a.Reply("Do you want to clear the default folder", "No").Reply("This will save", "Yes")
+                                      f.SetDefaultFolderToolStripMenuItem.PerformClick()
+                                      Assert.Equal(strNew & "\Budget.cfg", strCurrentFileName)
+                                      f.btnSave.PerformClick()
+                                  End Sub)
             Assert.True(File.Exists(Path.Combine(strNew, "Budget.cfg")))
+            WithBudget(strNew, a, Sub(f) OnWeekDetails(f, a, Sub(w) Assert.Equal("1200", w.dgv1(7, 2).Value)))
             glbDefaultFolder = strOld
             Save_Settings_Folder(strOld)
             Assert.Empty(a.Unexpected)
-            f.Close()
         End Using
     End Sub
 

@@ -160,6 +160,7 @@ Public Class ItemsTests
             f.btnUpdate.PerformClick()
             Assert.Equal({"Household", "rent", "Pay"}, ItemsColumn(f, 1))
             Assert.Equal("Income", f.dgv1(2, 1).Value)
+            Assert.Equal({"00001", "00002", "00003"}, ItemsColumn(f, 0))
             AddItem(f, "HOUSEHOLD", "Heading")
             Assert.Equal({"HOUSEHOLD", "rent", "Pay"}, ItemsColumn(f, 1))
             Assert.Equal(2, a.Seen.Where(Function(s) s.StartsWith("Already exists")).Count)

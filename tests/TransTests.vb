@@ -228,6 +228,19 @@ Public Class TransTests
         Directory.CreateDirectory(Path.Combine(strDir, "a", "b"))
         File.Copy(Path.Combine(strDir, "Budget.cfg"), strOther & ".cfg")
         WriteEncrypted(strOther & ".trx", {"03,01/04,Household,Rent,Other rent,Spend,5.00,00002"})
+        ' Declined, the budget keeps its own name: the next plain Save leaves Other alone.
+        Using a As New Answerer
+            a.Reply("Save to the existing file name", "No").PickFile(strOther & ".cfg").Reply("File already exists", "No")
+            WithBudget(strDir, a, Sub(f)
+                                      f.txtFor.Text = "Changed"
+                                      f.btnSave.PerformClick()
+                                      Assert.Equal(Win(Path.Combine(strDir, "Budget.cfg")), f.txtFile.Text)
+                                      a.Reply("Save to the existing file name", "Yes")
+                                      f.btnSave.PerformClick()
+                                  End Sub)
+            Assert.Empty(a.Unexpected)
+        End Using
+        Assert.Equal("Budget for Test;0;Pword=;00003", ReadEncrypted(strOther & ".cfg")(0))
         SaveAs(strDir, "Other.cfg", "File already exists")
         Assert.Equal({"02,05/03,Household,Rent,March rent,Spend,1200.00,00002"}, ReadEncrypted(strOther & ".trx"))
         Assert.True(File.Exists(Path.Combine(strDir, "Budget.trx")))
