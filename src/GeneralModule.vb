@@ -815,6 +815,7 @@ Module GeneralModule
                     strArr = Split(srLine, ",")
                     If strArr.Length <> 8 Then
                         MsgBox("Error in transaction input file. File will be cleared so you can start again")
+                        File.Delete(strCurrentTransFileName)
                         End
                     End If
                     Dim row As New DataGridViewRow

@@ -369,7 +369,7 @@ Public Class frmEnterSpendDetails
 
         End If
 
-        cboDate.Text = ""
+        cboDate.SelectedIndex = -1
         txtDescription.Text = ""
         txtValue.Text = ""
         ckbMulti.Checked = False
@@ -494,7 +494,7 @@ Public Class frmEnterSpendDetails
 
         blnChange = False
         txtBudgetItem.Text = ""
-        cboDate.Text = ""
+        cboDate.SelectedIndex = -1
         txtDescription.Text = ""
         txtValue.Text = ""
         btnRemove.Enabled = False
@@ -513,7 +513,7 @@ Public Class frmEnterSpendDetails
 
         dgv2.Rows.RemoveAt(intSaveDGV2Row)
 
-        cboDate.Text = ""
+        cboDate.SelectedIndex = -1
         txtDescription.Text = ""
         txtValue.Text = ""
         txtType.Text = ""
@@ -572,7 +572,7 @@ Public Class frmEnterSpendDetails
     Private Sub dgv2_Sorted(sender As Object, e As EventArgs) Handles dgv2.Sorted
         blnChangeRow = False
         txtBudgetItem.Text = ""
-        cboDate.Text = ""
+        cboDate.SelectedIndex = -1
         txtDescription.Text = ""
         txtValue.Text = ""
         btnRemove.Enabled = False
@@ -674,7 +674,7 @@ Public Class frmEnterSpendDetails
         If ckbMulti.Checked = False And dgv3.SelectedRows.Count > 1 Then
             MsgBox("Multi checkbox is not ticked and multiple rows have been chosen." & vbCrLf & "Selection will be cleared")
             dgv3.ClearSelection()
-            cboDate.Text = ""
+            cboDate.SelectedIndex = -1
             txtDescription.Text = ""
             txtValue.Text = ""
             blnChangeDGV3Row = False
@@ -705,7 +705,7 @@ Public Class frmEnterSpendDetails
                     cboDate.Enabled = False
                     txtDescription.Enabled = True
                     txtValue.Enabled = False
-                    cboDate.Text = ""
+                    cboDate.SelectedIndex = -1
                     txtDescription.Text = glbMultiDesc
                     txtValue.Text = ""
                     blnChangeDGV3Row = True
@@ -715,7 +715,9 @@ Public Class frmEnterSpendDetails
                 cboDate.Enabled = True
                 txtDescription.Enabled = True
                 txtValue.Enabled = True
-                ' "dd/MM" matches the items built into cboDate at load.
+                ' "dd/MM" matches the items built into cboDate at load; a date outside the week
+                ' is added to them.
+                If Not cboDate.Items.Contains(Format(datResult, "dd/MM")) Then cboDate.Items.Add(Format(datResult, "dd/MM"))
                 cboDate.Text = Format(datResult, "dd/MM")
                 txtDescription.Text = CStr(dgv3(2, e.RowIndex).Value)
                 txtValue.Text = FormatNumber((dgv3(1, e.RowIndex).Value), 2, TriState.True)
@@ -759,7 +761,7 @@ Public Class frmEnterSpendDetails
         ' While an existing row is being edited, the entered date, description and value are kept,
         ' so the row can be moved to another budget item.
         If blnChangeRow = False Then
-            cboDate.Text = ""
+            cboDate.SelectedIndex = -1
             txtDescription.Text = ""
             txtValue.Text = ""
             ckbMulti.Checked = False
@@ -774,6 +776,7 @@ Public Class frmEnterSpendDetails
         blnChangeDGV3Row = False
         ' Only rows of the passed month can be changed. Their index is kept for OK and Remove.
         If dgv2(0, e.RowIndex).Value = passMonth Then
+            If Not cboDate.Items.Contains(CStr(dgv2(1, e.RowIndex).Value)) Then cboDate.Items.Add(CStr(dgv2(1, e.RowIndex).Value))
             cboDate.Text = CStr(dgv2(1, e.RowIndex).Value)
 
             txtBudgetItem.Text = CStr(dgv2(2, e.RowIndex).Value)
@@ -813,7 +816,7 @@ Public Class frmEnterSpendDetails
     Private Sub ckbMulti_CheckedChanged(sender As Object, e As EventArgs) Handles ckbMulti.CheckedChanged
         If ckbMulti.Checked Then
             txtDescription.Text = glbMultiDesc
-            cboDate.Text = ""
+            cboDate.SelectedIndex = -1
             txtValue.Text = ""
             ' MultiSelect on dgv3 follows the box, so without it a selection holds one row.
             dgv3.MultiSelect = True

@@ -374,9 +374,8 @@ Partial Public Class frmMonthly
                     dblVar = FindActual(CStr(CDbl(strFInDDMM1) - 1), dgv1.Item(0, e.RowIndex).Value)
                     'if the actual is -ve need to convert to +
                     If IsNumeric(dgv1.Item(e.ColumnIndex, e.RowIndex).Value) Then
-                        ' When the budget cell is negative, both the budget and the actual are
-                        ' shown with their sign flipped. The actual is flipped only in that case.
-                        If CDbl(dgv1.Item(e.ColumnIndex, e.RowIndex).Value) < 0 Then dblVar = dblVar * -1
+                        ' The actual is shown positive, like the budget value below.
+                        If dblVar < 0 Then dblVar = dblVar * -1
                     End If
                     If IsNumeric(dgv1.Item(e.ColumnIndex, e.RowIndex).Value) Then
                         intActualT = dgv1.Item(e.ColumnIndex, e.RowIndex).Value

@@ -53,6 +53,7 @@ Public Class MonthlyTests
                           ClickCell(m, 8, 1, MouseButtons.Right)
                       End Sub, "7")
             Assert.Equal("True|True|False", colours)
+            Assert.Contains(a.Seen, Function(x) x.Contains("Actual value entered = 1200"))
             Assert.Equal("01/02 to " & Date.DaysInMonth(Now.Year, 2) & "/02", strWeek)
             Assert.Empty(a.Unexpected)
         End Using

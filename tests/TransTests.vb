@@ -22,11 +22,11 @@ Public Class TransTests
         End Using
     End Sub
 
-    ''' <summary>Opens Enter money details for March from Week Details and runs act on it.</summary>
-    Private Sub OnMarch(f As frmItems, a As Answerer, act As Action(Of frmEnterSpendDetails))
+    ''' <summary>Opens Enter money details for March (or, by its column, a week of March) from Week Details and runs act on it.</summary>
+    Private Sub OnMarch(f As frmItems, a As Answerer, act As Action(Of frmEnterSpendDetails), Optional intCol As Integer = 0)
         OnWeekDetails(f, a, Sub(w)
                                 Later(a, act, True)
-                                ClickTransCell(w, "dgv1", 0, 2)
+                                ClickTransCell(w, "dgv1", intCol, 2)
                             End Sub)
     End Sub
 
@@ -56,6 +56,33 @@ Public Class TransTests
                                                            e.btnExit.PerformClick()
                                                        End Sub))
             Assert.Equal({"02,05/03,Household,Rent,March rent,Spend,1250.00,00002"}, ReadEncrypted(Path.Combine(strDir, "Budget.trx")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AWeekKeepsTheOwnDatesOfATransactionAndABankLineOutsideIt()
+        Dim strDir As String = MakeTransBudget("02,20/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Dim strFirst As String = ""
+        Using a As New Answerer
+            a.Reply("Information has been saved", "OK")
+            WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
+                                                           strFirst = CStr(e.cboDate.Items(0))
+                                                           Enter(e, 2, strFirst, "Pay", "3000")
+                                                           Assert.Equal("", e.cboDate.Text)
+                                                           ClickTransCell(e, "dgv2", 0, 1)
+                                                           Assert.Equal("20/03", e.cboDate.Text)
+                                                           e.txtValue.Text = "1100"
+                                                           e.btnOK.PerformClick()
+                                                           Assert.Equal("", e.cboDate.Text)
+                                                           LocateBankFile(e, a, "25/03/2024,-45.20,Supermarket")
+                                                           ClickTransCell(e, "dgv1", 1, 1)
+                                                           ClickTransCell(e, "dgv3", 0, 0)
+                                                           e.btnOK.PerformClick()
+                                                           e.btnSave.PerformClick()
+                                                           e.btnExit.PerformClick()
+                                                       End Sub, 2))
+            Assert.Equal({"02," & strFirst & ",Household,Salary,Pay,Income,3000.00,00003", "02,20/03,Household,Rent,March rent,Spend,1100.00,00002",
+                          "02,25/03,Household,Rent,Supermarket,Spend,45.20,00002"}, ReadEncrypted(Path.Combine(strDir, "Budget.trx")))
         End Using
     End Sub
 
@@ -291,6 +318,27 @@ Public Class TransTests
                                   End Sub)
         End Using
         Assert.Equal(2, ReadEncrypted(Path.Combine(strDir, "Budget.trx")).Length)
+    End Sub
+
+    Public Shared Sub ShortTransactionLine()
+        Using a As New Answerer
+            OpenItems(a, Path.Combine(Environment.GetEnvironmentVariable("SB_TRX_DIR"), "Budget.cfg"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ShortTransactionLineEndsTheProgramAndClearsTheFile()
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00")
+        Environment.SetEnvironmentVariable("SB_TRX_DIR", strDir)
+        Dim intExit As Integer
+        Dim strOut As String = RunChild("TransTests.ShortTransactionLine", intExit)
+        Assert.Contains("Error in transaction input file", strOut)
+        Assert.DoesNotContain("Scenario returned", strOut)
+        Assert.False(File.Exists(Path.Combine(strDir, "Budget.trx")))
+        Using a As New Answerer
+            WithBudget(strDir, a, Sub(f) Assert.Equal(1, dgvTrans.RowCount))
+            Assert.Empty(a.Unexpected)
+        End Using
     End Sub
 
     <Fact>
