@@ -248,9 +248,9 @@ Partial Public Class frmMonthly
                         blnFinish = True
                         Exit Do
                     End If
-                    If intNoDays > CInt(strProgDays(intCount + 1)) Then
+                    Do While intNoDays > CInt(strProgDays(intCount + 1))
                         intCount = intCount + 1
-                    End If
+                    Loop
                     If intCount > intEnd Then
                         blnFinish = True
                         Exit Do

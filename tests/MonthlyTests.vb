@@ -245,7 +245,8 @@ Public Class MonthlyTests
             "00005,Weekly,Spend,10,Weekly,1,,1,2,::::::::::::",
             "00006,Every6Weeks,Spend,90,Weekly,6,,1,12,::::::::::::",
             "00007,FiveDaysAWeek,Spend,4,Daily,0,5,1,6,::::::::::::",
-            "00008,Every10Days,Spend,30,Daily,10,,1,12,::::::::::::")
+            "00008,Every10Days,Spend,30,Daily,10,,1,12,::::::::::::",
+            "00009,Snacks,Spend,5,Daily,45,,1,12,::::::::::::")
         Assert.Equal("", rows("messages"))
         Assert.Equal("||-600||||||||||-600", rows("Yearly"))
         Assert.Equal("|-100|||-100|||-100|||-100||-400", rows("Every3Months"))
@@ -255,6 +256,8 @@ Public Class MonthlyTests
         Assert.Equal("-89|-80|-89|-86|-89|-86|||||||-519", rows("FiveDaysAWeek"))
         Assert.Equal("-90|-60|", rows("Every10Days").Substring(0, 8))
         Assert.EndsWith("|-1080", rows("Every10Days"))
+        ' Days 45 to 360: Feb, Mar, May, Jun, Aug, Sep, Nov and Dec.
+        Assert.Equal("|-5|-5||-5|-5||-5|-5||-5|-5|-40", rows("Snacks"))
     End Sub
 
     <Fact>
