@@ -120,7 +120,7 @@ Public Class frmReportDetail
 
         ' Items are grouped under the nearest Heading row above them, so the first row must be
         ' one.
-        If passDGV.Item(14, 0).Value <> "Heading" Then
+        If passDGV.RowCount = 0 OrElse passDGV.Item(14, 0).Value <> "Heading" Then
             MsgBox("This part of the system requires a Heading to be the first entry in the Item list")
             Me.Close()
 

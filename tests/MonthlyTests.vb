@@ -210,6 +210,22 @@ Public Class MonthlyTests
     End Sub
 
     <Fact>
+    Public Sub DetailReportOnAnEmptyBudgetAsksForAHeading()
+        Dim blnOpen As Boolean
+        Using a As New Answerer
+            a.Reply("requires a Heading to be the first entry", "OK")
+            InSummary(MakeBudget("Home", {}), a,
+                      Sub(m)
+                          m.btnPrintDetail.PerformClick()
+                          blnOpen = m.Visible
+                      End Sub)
+            Assert.True(blnOpen)
+            Assert.Contains(a.Seen, Function(s) s.Contains("requires a Heading"))
+            Assert.Empty(a.Unexpected)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WithoutActualsOnlyTheWorksheetPrints()
         Dim strName As String = UniqueName()
         Dim blnAllow As Boolean = blnAllowPaymentsAndIncome
