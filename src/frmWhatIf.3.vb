@@ -69,6 +69,7 @@ Partial Public Class frmWhatIf
 
             For Each passedCell As DataGridViewCell In passSourceDGV.Rows(intRowTempCounter).Cells
                 tempRow.Cells(intColTempCounter).Value = passedCell.Value
+                tempRow.Cells(intColTempCounter).Style = New DataGridViewCellStyle(passedCell.Style)
                 tempRow.Cells(intColTempCounter).Style.Font = passedCell.Style.Font
                 tempRow.Cells(intColTempCounter).Style.BackColor = passedCell.Style.BackColor
                 tempRow.Cells(intColTempCounter).Tag = passedCell.Tag

@@ -111,12 +111,13 @@ Public Class WhatIfTests
                      TypeInCell(w, "Rent", 0, "10")
                      w.btnNextYear.PerformClick()
                      w.btnNextYear.PerformClick()
+                     TypeInCell(w, "Gas", 2, "70")
                      For i As Integer = 1 To 3
                          w.btnPrevYear.PerformClick()
-                         got &= w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value & " " & w.txtStartBalance.Text & ";"
+                         got &= w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value & " " & w.txtStartBalance.Text & " " & (w.dgv1(2, 2).Style.BackColor = Color.Yellow) & ";"
                      Next
                  End Sub)
-        Assert.Equal("1:-110 10,700;0:-100 500;0:-100 500;", got)
+        Assert.Equal("1:-110 10,700 False;0:-100 500 False;0:-100 500 False;", got)
     End Sub
 
     <Fact>
