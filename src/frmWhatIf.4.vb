@@ -297,7 +297,6 @@ Partial Public Class frmWhatIf
         CalculateTotals(dgv1)
 
         blnCalculate = False
-        blnChangedFigures = False
 
     End Sub
 

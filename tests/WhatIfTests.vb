@@ -78,7 +78,7 @@ Public Class WhatIfTests
     <Fact>
     Public Sub CalculateAppliesTheChangesOnceToTheYearShown()
         Dim got As String = ""
-        OnWhatIf(New Answerer().Input("Worksheet Calculation options", "C"),
+        OnWhatIf(New Answerer().Input("Worksheet Calculation options", "C").Reply("Changes have been made", "OK"),
                  Sub(w)
                      TypeInCell(w, "Rent", 0, "10")
                      w.btnCalculate.PerformClick()
@@ -226,9 +226,10 @@ Public Class WhatIfTests
         Dim a As New Answerer
         OnWhatIf(a, Sub(w) w.btnExit.PerformClick())
         Assert.DoesNotContain(a.Seen, Function(s) s.Contains("Figures changed"))
-        a = New Answerer().Reply("Figures changed on this screen will not be reflected in the Budget", "OK")
+        a = New Answerer().Input("Worksheet Calculation options", "C").Reply("Figures changed on this screen will not be reflected in the Budget", "OK")
         OnWhatIf(a, Sub(w)
                         TypeInCell(w, "Rent", 0, "5%")
+                        w.btnCalculate.PerformClick()
                         w.btnExit.PerformClick()
                     End Sub)
         Assert.Contains(a.Seen, Function(s) s.Contains("Figures changed"))
