@@ -714,6 +714,8 @@ Partial Public Class frmWhatIf
 
                 CopyDGVToAnother(dgv1, EntryIntoCurrentYear)
 
+                txtGoToYear.Text = "0"
+
                 blnChangedFigures = False
 
             Else

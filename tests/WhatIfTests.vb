@@ -129,9 +129,12 @@ Public Class WhatIfTests
                      w.btnNextYear.PerformClick()
                      w.btnNextYear.PerformClick()
                      TypeInBox(w, w.txtGoToYear, "5")
-                     got = w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value
+                     got = w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value & ";"
+                     w.btnNextYear.PerformClick()
+                     TypeInBox(w, w.txtGoToYear, "5")
+                     got &= w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value
                  End Sub)
-        Assert.Equal("5:-161", got)
+        Assert.Equal("5:-161;5:-161", got)
     End Sub
 
     <Fact>
