@@ -297,7 +297,6 @@ Partial Public Class frmWhatIf
         CalculateTotals(dgv1)
 
         blnCalculate = False
-        blnChangedFigures = False
 
     End Sub
 
@@ -714,6 +713,8 @@ Partial Public Class frmWhatIf
                 End If
 
                 CopyDGVToAnother(dgv1, EntryIntoCurrentYear)
+
+                txtGoToYear.Text = "0"
 
                 blnChangedFigures = False
 

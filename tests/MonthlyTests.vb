@@ -211,6 +211,22 @@ Public Class MonthlyTests
     End Sub
 
     <Fact>
+    Public Sub DetailReportOnAnEmptyBudgetAsksForAHeading()
+        Dim blnOpen As Boolean
+        Using a As New Answerer
+            a.Reply("requires a Heading to be the first entry", "OK")
+            InSummary(MakeBudget("Home", {}), a,
+                      Sub(m)
+                          m.btnPrintDetail.PerformClick()
+                          blnOpen = m.Visible
+                      End Sub)
+            Assert.True(blnOpen)
+            Assert.Contains(a.Seen, Function(s) s.Contains("requires a Heading"))
+            Assert.Empty(a.Unexpected)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WithoutActualsOnlyTheWorksheetPrints()
         Dim strName As String = UniqueName()
         Dim blnAllow As Boolean = blnAllowPaymentsAndIncome
@@ -246,7 +262,8 @@ Public Class MonthlyTests
             "00005,Weekly,Spend,10,Weekly,1,,1,2,::::::::::::",
             "00006,Every6Weeks,Spend,90,Weekly,6,,1,12,::::::::::::",
             "00007,FiveDaysAWeek,Spend,4,Daily,0,5,1,6,::::::::::::",
-            "00008,Every10Days,Spend,30,Daily,10,,1,12,::::::::::::")
+            "00008,Every10Days,Spend,30,Daily,10,,1,12,::::::::::::",
+            "00009,Snacks,Spend,5,Daily,45,,1,12,::::::::::::")
         Assert.Equal("", rows("messages"))
         Assert.Equal("||-600||||||||||-600", rows("Yearly"))
         Assert.Equal("|-100|||-100|||-100|||-100||-400", rows("Every3Months"))
@@ -256,6 +273,8 @@ Public Class MonthlyTests
         Assert.Equal("-89|-80|-89|-86|-89|-86|||||||-519", rows("FiveDaysAWeek"))
         Assert.Equal("-90|-60|", rows("Every10Days").Substring(0, 8))
         Assert.EndsWith("|-1080", rows("Every10Days"))
+        ' Days 45 to 360: Feb, Mar, May, Jun, Aug, Sep, Nov and Dec.
+        Assert.Equal("|-5|-5||-5|-5||-5|-5||-5|-5|-40", rows("Snacks"))
     End Sub
 
     <Fact>

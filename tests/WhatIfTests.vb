@@ -78,7 +78,7 @@ Public Class WhatIfTests
     <Fact>
     Public Sub CalculateAppliesTheChangesOnceToTheYearShown()
         Dim got As String = ""
-        OnWhatIf(New Answerer().Input("Worksheet Calculation options", "C"),
+        OnWhatIf(New Answerer().Input("Worksheet Calculation options", "C").Reply("Changes have been made", "OK"),
                  Sub(w)
                      TypeInCell(w, "Rent", 0, "10")
                      w.btnCalculate.PerformClick()
@@ -111,12 +111,13 @@ Public Class WhatIfTests
                      TypeInCell(w, "Rent", 0, "10")
                      w.btnNextYear.PerformClick()
                      w.btnNextYear.PerformClick()
+                     TypeInCell(w, "Gas", 2, "70")
                      For i As Integer = 1 To 3
                          w.btnPrevYear.PerformClick()
-                         got &= w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value & " " & w.txtStartBalance.Text & ";"
+                         got &= w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value & " " & w.txtStartBalance.Text & " " & (w.dgv1(2, 2).Style.BackColor = Color.Yellow) & ";"
                      Next
                  End Sub)
-        Assert.Equal("1:-110 10,700;0:-100 500;0:-100 500;", got)
+        Assert.Equal("1:-110 10,700 False;0:-100 500 False;0:-100 500 False;", got)
     End Sub
 
     <Fact>
@@ -128,9 +129,12 @@ Public Class WhatIfTests
                      w.btnNextYear.PerformClick()
                      w.btnNextYear.PerformClick()
                      TypeInBox(w, w.txtGoToYear, "5")
-                     got = w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value
+                     got = w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value & ";"
+                     w.btnNextYear.PerformClick()
+                     TypeInBox(w, w.txtGoToYear, "5")
+                     got &= w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value
                  End Sub)
-        Assert.Equal("5:-161", got)
+        Assert.Equal("5:-161;5:-161", got)
     End Sub
 
     <Fact>
@@ -225,9 +229,10 @@ Public Class WhatIfTests
         Dim a As New Answerer
         OnWhatIf(a, Sub(w) w.btnExit.PerformClick())
         Assert.DoesNotContain(a.Seen, Function(s) s.Contains("Figures changed"))
-        a = New Answerer().Reply("Figures changed on this screen will not be reflected in the Budget", "OK")
+        a = New Answerer().Input("Worksheet Calculation options", "C").Reply("Figures changed on this screen will not be reflected in the Budget", "OK")
         OnWhatIf(a, Sub(w)
                         TypeInCell(w, "Rent", 0, "5%")
+                        w.btnCalculate.PerformClick()
                         w.btnExit.PerformClick()
                     End Sub)
         Assert.Contains(a.Seen, Function(s) s.Contains("Figures changed"))
