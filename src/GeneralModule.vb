@@ -713,11 +713,36 @@ Module GeneralModule
         For Each tb As ToolBar In PassDialog.Controls.OfType(Of ToolBar)()
             AddHandler tb.ButtonClick, Sub(sender, e)
                                            If e.Button.ToolTipText <> "Print" Then Exit Sub
-                                           PassDialog.Document.PrintController = New StandardPrintController
+                                           PassDialog.Document.PrintController = New PointPrintController
                                            PassDialog.Document.Print()
                                        End Sub
         Next
     End Sub
+
+    ''' <summary>
+    ''' libgdiplus prints text at coordinates taken as points, but lines and images in the page
+    ''' unit (1/100 inch); in points scaled by 0.72 all land where the preview shows them. The
+    ''' scale is set anew on each page, which is drawn with the same Graphics.
+    ''' </summary>
+    Private Class PointPrintController
+        Inherits StandardPrintController
+        Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
+            Dim g As Graphics = MyBase.OnStartPage(document, e)
+            g.PageUnit = GraphicsUnit.Point
+            g.ResetTransform()
+            g.ScaleTransform(0.72F, 0.72F)
+            Return g
+        End Function
+
+        ' Told "landscape", CUPS turns the pages after the first a second time and cuts their right
+        ' side; the pages are drawn landscape already, so CUPS is not told.
+        Public Overrides Sub OnEndPrint(document As PrintDocument, e As PrintEventArgs)
+            Dim blnLandscape As Boolean = document.DefaultPageSettings.Landscape
+            document.DefaultPageSettings.Landscape = False
+            MyBase.OnEndPrint(document, e)
+            document.DefaultPageSettings.Landscape = blnLandscape
+        End Sub
+    End Class
 
     Public Sub PrintMyForm(ByVal MyForm As Form)
         m_PrintBitmap = GetFormImage(MyForm)

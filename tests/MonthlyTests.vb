@@ -16,6 +16,9 @@ Public Class MonthlyTests
         "01,05/02,Household,Rent,FebRentPaid,Spend,1200,00002",
         "07,05/08,Household,Rent,AugRentPaid,Spend,50,00002"}
 
+    ''' <summary>Heading Misc with Item10 to Item43, spending 1 a month: with the rows above, over a page.</summary>
+    Private Shared ReadOnly Misc() As String = {"00009,Misc,Heading"}.Concat(Enumerable.Range(10, 34).Select(Function(i) "000" & i & ",Item" & i & ",Spend,1,Monthly,1,,1,12,::::::::::::")).ToArray
+
     Private Shared Function Cells(m As frmMonthly, row As Integer) As String
         Return String.Join("|", m.dgv1.Rows(row).Cells.Cast(Of DataGridViewCell).Take(14).Select(Function(c) c.Value))
     End Function
@@ -132,11 +135,14 @@ Public Class MonthlyTests
             "00007,Fuel,Spend,30,Monthly,1,,1,12,::::::::::::", "00008,Parking,Spend,20,Monthly,1,,1,12,::::::::::::"}
         Using a As New Answerer
             PrintFromPreview(a)
-            InSummary(MakeBudget(strName, lines), a, Sub(m) m.btnPrint.PerformClick())
+            InSummary(MakeBudget(strName, lines.Concat(Misc).ToArray), a, Sub(m) m.btnPrint.PerformClick())
             Dim strText As String = PrintedText(strName)
             ' Household's subtotal takes in Power after the zero-total Spare; Car's is printed once.
             Assert.Matches("(?m)^ +-175 +-175 ", strText)
             Assert.Equal(1, Regex.Matches(strText, "(?m)^ +-50 +-50 ").Count)
+            ' Dec and Total are on the page, and so is every row.
+            Assert.Matches("(?m)^Rent( +-100){12} +-1,200$", strText)
+            Assert.Equal(34, Regex.Matches(strText, "(?m)^Item\d\d( +-1){12} +-12$").Count)
             Assert.Empty(a.Unexpected)
         End Using
     End Sub
@@ -189,8 +195,11 @@ Public Class MonthlyTests
                           m.btnPrintDetail.PerformClick()
                       End Sub, "7")
             Dim texts As List(Of String) = PrintedTexts(strName, 2)
-            Assert.Single(texts, Function(t) t.Contains("FebRentPaid") AndAlso t.Contains("AugRentPaid"))
+            Dim strAll As String = texts.Single(Function(t) t.Contains("FebRentPaid") AndAlso t.Contains("AugRentPaid"))
             Assert.Single(texts, Function(t) t.Contains("FebRentPaid") AndAlso Not t.Contains("AugRentPaid"))
+            ' Actual Amt is on the page, with each transaction's amount, and so is every month's line.
+            Assert.Matches("Actual Amt(.|\n)*FebRentPaid +1,200.00(.|\n)*AugRentPaid +50.00", strAll)
+            Assert.Equal(12, Regex.Matches(strAll, "(?m)^ +Salary +\w+ +Income +2,000").Count)
             Assert.Empty(a.Unexpected)
         End Using
     End Sub
@@ -222,7 +231,7 @@ Public Class MonthlyTests
                                               r.btnPrintWorksheet.PerformClick()
                                           End Sub)
             Try
-                InSummary(MakeBudget(strName, Household), a,
+                InSummary(MakeBudget(strName, Household.Concat(Misc).ToArray), a,
                           Sub(m)
                               offered = m.btnPrintDetail.Text
                               m.btnPrintDetail.PerformClick()
@@ -231,7 +240,11 @@ Public Class MonthlyTests
                 blnAllowPaymentsAndIncome = blnAllow
             End Try
             Assert.Equal("False|False|True", offered)
-            Assert.Matches("Worksheet report For Month Feb(.|\n)*Rent +1,200", PrintedText(strName))
+            Dim strText As String = PrintedText(strName)
+            Assert.Matches("Worksheet report For Month Feb(.|\n)*Rent +1,200", strText)
+            ' The page number at the right edge, and every row.
+            Assert.Contains("Page 1", strText)
+            Assert.Equal(34, Regex.Matches(strText, "(?m)^ +Item\d\d +1$").Count)
             Assert.Empty(a.Unexpected)
         End Using
     End Sub
