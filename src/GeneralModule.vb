@@ -708,9 +708,11 @@ Module GeneralModule
     ''' <summary>
     ''' Mono's print preview has a toolbar whose Print button does nothing; there it prints the
     ''' document, as the preview's Print button does on Windows (whose preview has no ToolBar).
+    ''' The toolbar is hooked once, though the preview loads each time it is shown.
     ''' </summary>
     Public Sub PrintButtonOfPreview(PassDialog As PrintPreviewDialog)
-        For Each tb As ToolBar In PassDialog.Controls.OfType(Of ToolBar)()
+        For Each tb As ToolBar In PassDialog.Controls.OfType(Of ToolBar)().Where(Function(t) t.Tag Is Nothing)
+            tb.Tag = "Print"
             AddHandler tb.ButtonClick, Sub(sender, e)
                                            If e.Button.ToolTipText <> "Print" Then Exit Sub
                                            PassDialog.Document.PrintController = New PointPrintController

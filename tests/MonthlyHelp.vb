@@ -117,10 +117,14 @@ Public Module MonthlyHelp
         Return PrintedTexts(marker, 1)(0)
     End Function
 
-    ''' <summary>The texts of the given number of printed documents that hold marker.</summary>
+    ''' <summary>
+    ''' The texts of the printed documents that hold marker, at least count of them, read once the
+    ''' printer's queue is empty.
+    ''' </summary>
     Public Function PrintedTexts(marker As String, count As Integer) As List(Of String)
         Dim texts As New List(Of String)
         WaitFor(Function()
+                    If Run("lpstat", "-o") <> "" Then Return False
                     Dim pdfs() As String = If(Directory.Exists("/root/PDF"), Directory.GetFiles("/root/PDF", "*.pdf"), {})
                     texts = pdfs.Select(Function(p) Run("pdftotext", "-layout """ & p & """ -")).Where(Function(t) t.Contains(marker)).ToList
                     Return texts.Count >= count

@@ -135,8 +135,16 @@ Public Class MonthlyTests
             "00007,Fuel,Spend,30,Monthly,1,,1,12,::::::::::::", "00008,Parking,Spend,20,Monthly,1,,1,12,::::::::::::"}
         Using a As New Answerer
             PrintFromPreview(a)
-            InSummary(MakeBudget(strName, lines.Concat(Misc).ToArray), a, Sub(m) m.btnPrint.PerformClick())
-            Dim strText As String = PrintedText(strName)
+            PrintFromPreview(a)
+            InSummary(MakeBudget(strName, lines.Concat(Misc).ToArray), a,
+                      Sub(m)
+                          m.btnPrint.PerformClick()
+                          m.btnPrint.PerformClick()
+                      End Sub)
+            ' One copy for each press.
+            Dim texts As List(Of String) = PrintedTexts(strName, 2)
+            Assert.Equal(2, texts.Count)
+            Dim strText As String = texts(0)
             ' Household's subtotal takes in Power after the zero-total Spare; Car's is printed once.
             Assert.Matches("(?m)^ +-175 +-175 ", strText)
             Assert.Equal(1, Regex.Matches(strText, "(?m)^ +-50 +-50 ").Count)
@@ -184,19 +192,20 @@ Public Class MonthlyTests
         Using a As New Answerer
             PrintFromPreview(a)
             PrintFromPreview(a)
-            Within(Of frmReportDetail)(a, Sub(r) r.btnPrint.PerformClick())
+            PrintFromPreview(a)
+            ' Three presses in one window: All, then Feb twice.
             Within(Of frmReportDetail)(a, Sub(r)
+                                              r.btnPrint.PerformClick()
                                               r.cboFromMonth.Text = "Feb"
                                               r.btnPrint.PerformClick()
+                                              r.btnPrint.PerformClick()
                                           End Sub)
-            InSummary(MakeBudget(strName, Household, Paid), a,
-                      Sub(m)
-                          m.btnPrintDetail.PerformClick()
-                          m.btnPrintDetail.PerformClick()
-                      End Sub, "7")
-            Dim texts As List(Of String) = PrintedTexts(strName, 2)
+            InSummary(MakeBudget(strName, Household, Paid), a, Sub(m) m.btnPrintDetail.PerformClick(), "7")
+            ' One copy for each press.
+            Dim texts As List(Of String) = PrintedTexts(strName, 3)
+            Assert.Equal(3, texts.Count)
             Dim strAll As String = texts.Single(Function(t) t.Contains("FebRentPaid") AndAlso t.Contains("AugRentPaid"))
-            Assert.Single(texts, Function(t) t.Contains("FebRentPaid") AndAlso Not t.Contains("AugRentPaid"))
+            Assert.Equal(2, texts.Where(Function(t) t.Contains("FebRentPaid") AndAlso Not t.Contains("AugRentPaid")).Count)
             ' Actual Amt is on the page, with each transaction's amount, and so is every month's line.
             Assert.Matches("Actual Amt(.|\n)*FebRentPaid +1,200.00(.|\n)*AugRentPaid +50.00", strAll)
             Assert.Equal(12, Regex.Matches(strAll, "(?m)^ +Salary +\w+ +Income +2,000").Count)

@@ -75,10 +75,12 @@ Public Class Answerer
                 Continue For
             End If
             handled.Add(f)
-            ' A common dialog shows the same form again each time it is opened. A dialog left
-            ' undisposed must not be finalized after its owner, or its finalizer fails the run.
+            ' A common dialog, and a print preview, shows the same form again each time it is
+            ' opened (a closed preview is not seen to change Visible). A dialog left undisposed
+            ' must not be finalized after its owner, or its finalizer fails the run.
             Dim shown As Form = f
             AddHandler f.VisibleChanged, Sub() If Not shown.Visible Then handled.Remove(shown)
+            AddHandler f.FormClosed, Sub() handled.Remove(shown)
             GC.SuppressFinalize(f)
             Seen.Add(strText)
             If Echo Then Console.WriteLine(strText) : Console.Out.Flush()
