@@ -749,6 +749,7 @@ Module GeneralModule
     Public Sub PrintMyForm(ByVal MyForm As Form)
         m_PrintBitmap = GetFormImage(MyForm)
         m_PrintDocument = New PrintDocument
+        m_PrintDocument.DefaultPageSettings.Landscape = True
         m_PrintDocument.Print()
     End Sub
 

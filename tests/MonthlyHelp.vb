@@ -125,11 +125,32 @@ Public Module MonthlyHelp
         Dim texts As New List(Of String)
         WaitFor(Function()
                     If Run("lpstat", "-o") <> "" Then Return False
-                    Dim pdfs() As String = If(Directory.Exists("/root/PDF"), Directory.GetFiles("/root/PDF", "*.pdf"), {})
-                    texts = pdfs.Select(Function(p) Run("pdftotext", "-layout """ & p & """ -")).Where(Function(t) t.Contains(marker)).ToList
+                    texts = PrintedPdfs().Select(Function(p) Run("pdftotext", "-layout """ & p & """ -")).Where(Function(t) t.Contains(marker)).ToList
                     Return texts.Count >= count
                 End Function, 60)
         Return texts
+    End Function
+
+    ''' <summary>The PDFs printed so far.</summary>
+    Public Function PrintedPdfs() As HashSet(Of String)
+        Return New HashSet(Of String)(If(Directory.Exists("/root/PDF"), Directory.GetFiles("/root/PDF", "*.pdf"), {}))
+    End Function
+
+    ''' <summary>
+    ''' The picture of a window of the given size printed since the PDFs before (Print Screen),
+    ''' with the size of its page.
+    ''' </summary>
+    Public Function PrintedWindow(before As HashSet(Of String), size As Size, ByRef page As String) As Bitmap
+        Dim bmp As Bitmap = Nothing, strPdf As String = Nothing
+        WaitFor(Function()
+                    For Each strPdf In PrintedPdfs().Except(before)
+                        bmp = PdfImage(strPdf)
+                        If bmp IsNot Nothing AndAlso bmp.Size = size Then Return True
+                    Next
+                    Return False
+                End Function, 60)
+        page = Text.RegularExpressions.Regex.Match(Run("pdfinfo", """" & strPdf & """"), "Page size: +(\d+ x \d+)").Groups(1).Value
+        Return bmp
     End Function
 
     ''' <summary>The first picture on a printed page, or Nothing.</summary>

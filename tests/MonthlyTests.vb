@@ -157,8 +157,8 @@ Public Class MonthlyTests
 
     <Fact>
     Public Sub PrintScreenPrintsTheWindow()
-        Dim before As New HashSet(Of String)(If(Directory.Exists("/root/PDF"), Directory.GetFiles("/root/PDF"), {}))
-        Dim szWindow As Size
+        Dim before As HashSet(Of String) = PrintedPdfs()
+        Dim szWindow As Size, strPage As String = ""
         Using a As New Answerer
             InSummary(MakeBudget("Home", Household), a,
                       Sub(m)
@@ -167,15 +167,9 @@ Public Class MonthlyTests
                       End Sub)
             Assert.Empty(a.Unexpected)
         End Using
-        ' The page holds one picture of the window's size, with the window's many colours.
-        Dim bmp As Bitmap = Nothing
-        WaitFor(Function()
-                    For Each strPdf As String In Directory.GetFiles("/root/PDF", "*.pdf").Where(Function(p) Not before.Contains(p))
-                        bmp = PdfImage(strPdf)
-                        If bmp IsNot Nothing AndAlso bmp.Size = szWindow Then Return True
-                    Next
-                    Return False
-                End Function, 60)
+        ' A landscape page holds one picture of the window's size, with the window's many colours.
+        Dim bmp As Bitmap = PrintedWindow(before, szWindow, strPage)
+        Assert.Equal("841 x 595", strPage)
         Dim colours As New HashSet(Of Color)
         For x As Integer = 0 To bmp.Width - 1 Step 7
             For y As Integer = 0 To bmp.Height - 1 Step 7

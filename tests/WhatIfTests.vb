@@ -10,10 +10,19 @@ Public Class WhatIfTests
 
     <Fact>
     Public Sub OpensWithSummaryItemsMonthsTotalsAndBalance()
-        Dim got As String = ""
-        OnWhatIf(New Answerer, Sub(w) got = RowOf(w, "Rent") & ";" & RowOf(w, "Salary") & ";" & w.dgv1.Columns(2).HeaderText & ";" &
-                                   w.txtMth1.Text & ";" & w.txtIMth1.Text & ";" & w.txtAnnualBudget.Text & ";" & w.txtStartBalance.Text & ";" & w.txtPMth1.Text & ";" & w.txtPMth12.Text)
+        Dim got As String = "", strPage As String = "", before As HashSet(Of String) = PrintedPdfs(), szWindow As Size
+        OnWhatIf(New Answerer, Sub(w)
+                                   got = RowOf(w, "Rent") & ";" & RowOf(w, "Salary") & ";" & w.dgv1.Columns(2).HeaderText & ";" &
+                                   w.txtMth1.Text & ";" & w.txtIMth1.Text & ";" & w.txtAnnualBudget.Text & ";" & w.txtStartBalance.Text & ";" & w.txtPMth1.Text & ";" & w.txtPMth12.Text
+                                   szWindow = w.ClientSize
+                                   ' The window is drawn on the screen first, as its user sees it.
+                                   Dim until As Date = Now.AddSeconds(1) : WaitFor(Function() Now > until)
+                                   w.PrintScreeToolStripMenuItem.PerformClick()
+                               End Sub)
         Assert.Equal("|" & Rent & ";|" & "1,000 1,000 1,000 1,000 1,000 1,000 1,000 1,000 1,000 1,000 1,000 1,000 12,000;Jan;-150;1,000;-1,800;500;1,350;10,700", got)
+        ' Print Screen prints the window on a landscape page.
+        PrintedWindow(before, szWindow, strPage).Dispose()
+        Assert.Equal("841 x 595", strPage)
     End Sub
 
     <Fact>
