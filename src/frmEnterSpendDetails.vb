@@ -715,10 +715,8 @@ Public Class frmEnterSpendDetails
                 cboDate.Enabled = True
                 txtDescription.Enabled = True
                 txtValue.Enabled = True
-                ' "dd/MM" matches the items built into cboDate at load; a date outside the week
-                ' is added to them.
-                If Not cboDate.Items.Contains(Format(datResult, "dd/MM")) Then cboDate.Items.Add(Format(datResult, "dd/MM"))
-                cboDate.Text = Format(datResult, "dd/MM")
+                ' "dd/MM" matches the items built into cboDate at load.
+                ShowDate(Format(datResult, "dd/MM"))
                 txtDescription.Text = CStr(dgv3(2, e.RowIndex).Value)
                 txtValue.Text = FormatNumber((dgv3(1, e.RowIndex).Value), 2, TriState.True)
                 intSaveDGV3Row = e.RowIndex
@@ -769,6 +767,12 @@ Public Class frmEnterSpendDetails
 
     End Sub
 
+    ''' <summary>Shows the date in the Date box; a date outside the week is added to its days.</summary>
+    Private Sub ShowDate(strDate As String)
+        If Not cboDate.Items.Contains(strDate) Then cboDate.Items.Add(strDate)
+        cboDate.Text = strDate
+    End Sub
+
     Private Sub dgv2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgv2.CellClick
         If e.RowIndex < 0 Then
             Exit Sub
@@ -776,8 +780,7 @@ Public Class frmEnterSpendDetails
         blnChangeDGV3Row = False
         ' Only rows of the passed month can be changed. Their index is kept for OK and Remove.
         If dgv2(0, e.RowIndex).Value = passMonth Then
-            If Not cboDate.Items.Contains(CStr(dgv2(1, e.RowIndex).Value)) Then cboDate.Items.Add(CStr(dgv2(1, e.RowIndex).Value))
-            cboDate.Text = CStr(dgv2(1, e.RowIndex).Value)
+            ShowDate(CStr(dgv2(1, e.RowIndex).Value))
 
             txtBudgetItem.Text = CStr(dgv2(2, e.RowIndex).Value)
             txtDescription.Text = CStr(dgv2(3, e.RowIndex).Value)

@@ -62,16 +62,14 @@ Partial Public Class frmWhatIf
         Dim tempRow As New DataGridViewRow      ' Start again, ensuring there are no duplicates - make sure there is always a new row
 
         For intRowTempCounter As Integer = 0 To passSourceDGV.Rows.Count - 1
-            ' The cloned row brings the cell layout. Value, font, back colour and Tag are then
-            ' copied cell by cell by position, which relies on the columns matching.
+            ' The cloned row brings the cell layout. Value, a style of the cell's own and Tag are
+            ' then copied cell by cell by position, which relies on the columns matching.
             tempRow = passSourceDGV.Rows(intRowTempCounter).Clone     ' don't pass pointers to source - use copy
             Dim intColTempCounter As Integer = 0    ' Needed to track where we are within the cell you create for each row
 
             For Each passedCell As DataGridViewCell In passSourceDGV.Rows(intRowTempCounter).Cells
                 tempRow.Cells(intColTempCounter).Value = passedCell.Value
                 tempRow.Cells(intColTempCounter).Style = New DataGridViewCellStyle(passedCell.Style)
-                tempRow.Cells(intColTempCounter).Style.Font = passedCell.Style.Font
-                tempRow.Cells(intColTempCounter).Style.BackColor = passedCell.Style.BackColor
                 tempRow.Cells(intColTempCounter).Tag = passedCell.Tag
                 intColTempCounter = intColTempCounter + 1
             Next
