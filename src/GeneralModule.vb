@@ -462,7 +462,7 @@ Module GeneralModule
             Return strMonthNames
         Catch
             MsgBox("Logic error detected. Default to start at month 1. ie January")
-            For intloopcount2 = 0 To 12
+            For intloopcount2 = 0 To 11
                 strMonthNames(intloopcount2) = glbMonthNamesG(intloopcount2)
             Next
             Return strMonthNames
@@ -567,7 +567,10 @@ Module GeneralModule
         SetupDGVValids()
         dgvValids.Rows.Clear()
         Dim passTempFileName = strFolder & "v" & Format(Now, "hhmmssfff")
-        Decrypt(passFileName, passTempFileName)
+        If Not Decrypt(passFileName, passTempFileName) Then
+            File.Delete(passTempFileName)
+            Return blnOpenBalanceFound
+        End If
         Dim sr As StreamReader = New StreamReader(passTempFileName)
         srLine = sr.ReadLine()
 
@@ -586,7 +589,7 @@ Module GeneralModule
             If strArr.Length > 1 Then
                 strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
                 strOBalance = strArr(1)
-                If strArr(2) = "Pword=" Then strValPassword = "" Else strValPassword = Trim(Mid(strArr(2), 7, Len(strArr(2)) - 6))
+                If strArr.Length < 3 OrElse strArr(2) = "Pword=" Then strValPassword = "" Else strValPassword = Trim(Mid(strArr(2), 7, Len(strArr(2)) - 6))
             End If
         Else
             strCustomer = Mid(srLine, 12, intComma - 12)

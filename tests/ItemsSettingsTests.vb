@@ -111,10 +111,19 @@ Public Class ItemsSettingsTests
             f.Close()
             f = NewItems(a)
             Assert.Equal("Jul", f.lblMonth1.Text)
-            Save_Settings_Calendar("1")
-            glbCalendarType = "1"
-            Assert.Empty(a.Unexpected)
             f.Close()
+            ' A start month out of range in the settings starts the year in January.
+            Save_Settings_Calendar("13")
+            a.Reply("Logic error detected. Default to start at month 1", "OK")
+            Try
+                f = NewItems(a)
+                Assert.Equal({"Jan", "Dec"}, {f.lblMonth1.Text, f.lblMonth12.Text})
+                f.Close()
+            Finally
+                Save_Settings_Calendar("1")
+                glbCalendarType = "1"
+            End Try
+            Assert.Empty(a.Unexpected)
         End Using
     End Sub
 
@@ -175,6 +184,29 @@ Public Class ItemsSettingsTests
             a.Reply("Combining Budget files does not combine", "OK").OnForm(Of frmFiles)(Sub(ff) ff.btnExit.PerformClick())
             f.CombineBudgetFilesToolStripMenuItem.PerformClick()
             Assert.Equal(5, f.dgv1.Rows.Count)
+            Assert.Empty(a.Unexpected)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CombineLeavesOutAFileItCannotDecryptAndTakesAHeaderOfNameAndBalanceOnly()
+        Dim strPlainDir As String = Directory.CreateDirectory(Path.Combine(Folder, "plain" & Guid.NewGuid.ToString("N"))).FullName
+        Dim strPlain As String = Path.Combine(strPlainDir, "Plain.cfg")
+        File.WriteAllText(strPlain, "Budget for Plain;50;Pword=;00001" & vbCrLf & "00001,Gas,Spend,50,Monthly,1,,1,12,::::::::::::" & vbCrLf)
+        Dim strShort As String = MakeItemsBudget("CombineShort", "Budget for Bob;30", "00001,Cars,Heading")
+        Using a As New Answerer
+            Dim f As frmItems = OpenItems(a, MakeItemsBudget("Combine3", Ann))
+            a.Reply("Combining Budget files does not combine", "OK").PickFile(strPlain).PickFile(strShort).Reply("File decryption failure", "OK")
+            a.OnForm(Of frmFiles)(Sub(ff) ff.BeginInvoke(Sub()
+                                                             ff.btnAddFile.PerformClick()
+                                                             ff.btnAddFile.PerformClick()
+                                                             ff.btnUpdate.PerformClick()
+                                                         End Sub))
+            f.CombineBudgetFilesToolStripMenuItem.PerformClick()
+            Assert.Equal({"Household", "Rent", "Cars"}, ItemsColumn(f, 1))
+            Assert.Equal("280", f.txtOpeningBalance.Text)
+            Assert.Equal({strPlain}, Directory.GetFiles(strPlainDir))
             Assert.Empty(a.Unexpected)
             f.Close()
         End Using
