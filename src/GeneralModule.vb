@@ -51,8 +51,8 @@ Module GeneralModule
     Public glbUniqueNo As Integer = 0
     Public glbBSMthVal(12) As Integer
     Public glbBIMthVal(12) As Integer
-    Public glbASMthVal(12) As Integer
-    Public glbAIMthVal(12) As Integer
+    Public glbASMthVal(12) As Double
+    Public glbAIMthVal(12) As Double
 
     Sub CalcWeekDates()
         Dim intDaysCount2 As Integer = 0
@@ -509,15 +509,15 @@ Module GeneralModule
             DES.Key = System.Text.ASCIIEncoding.ASCII.GetBytes("12345678")
             DES.IV = System.Text.ASCIIEncoding.ASCII.GetBytes("12345678")
             Dim desencrypt As ICryptoTransform = DES.CreateEncryptor(DES.Key, DES.IV)
-            Dim inFile As FileStream = New FileStream(passInputFileName, FileMode.Open, FileAccess.Read)
-            Dim outFile As FileStream = New FileStream(passOutputFileName, FileMode.Create, FileAccess.Write)
-            Dim encryptStream As CryptoStream = New CryptoStream(outFile, desencrypt, CryptoStreamMode.Write)
-            Dim byt(inFile.Length - 1) As Byte
-            inFile.Read(byt, 0, byt.Length)
-            encryptStream.Write(byt, 0, byt.Length)
-            encryptStream.Close()
-            inFile.Close()
-            outFile.Close()
+            Using inFile As FileStream = New FileStream(passInputFileName, FileMode.Open, FileAccess.Read), outFile As FileStream = New FileStream(passOutputFileName, FileMode.Create, FileAccess.Write)
+                Dim encryptStream As CryptoStream = New CryptoStream(outFile, desencrypt, CryptoStreamMode.Write)
+                Dim byt(inFile.Length - 1) As Byte
+                inFile.Read(byt, 0, byt.Length)
+                encryptStream.Write(byt, 0, byt.Length)
+                encryptStream.Close()
+                inFile.Close()
+                outFile.Close()
+            End Using
             Return True
         Catch Uca_err As Exception
             MsgBox("File encryption failure. Error = " & Uca_err.Message)
@@ -529,15 +529,17 @@ Module GeneralModule
             Dim DES As New DESCryptoServiceProvider
             DES.Key = System.Text.ASCIIEncoding.ASCII.GetBytes("12345678")
             DES.IV = System.Text.ASCIIEncoding.ASCII.GetBytes("12345678")
-            Dim fsread As New FileStream(passInputFileName, FileMode.Open, FileAccess.Read)
-            Dim desdecrypt As ICryptoTransform = DES.CreateDecryptor(DES.Key, DES.IV)
-            Dim cryptostreamDecr As New CryptoStream(fsread, desdecrypt, CryptoStreamMode.Read)
-            Dim orignalFileData As New StreamReader(cryptostreamDecr)
-            Dim Writer As New StreamWriter(passOutputFileName)
-            Writer.Write(orignalFileData.ReadToEnd)
-            cryptostreamDecr.Close()
-            orignalFileData.Close()
-            Writer.Close()
+            Using fsread As New FileStream(passInputFileName, FileMode.Open, FileAccess.Read)
+                Dim desdecrypt As ICryptoTransform = DES.CreateDecryptor(DES.Key, DES.IV)
+                Dim cryptostreamDecr As New CryptoStream(fsread, desdecrypt, CryptoStreamMode.Read)
+                Dim orignalFileData As New StreamReader(cryptostreamDecr)
+                Using Writer As New StreamWriter(passOutputFileName)
+                    Writer.Write(orignalFileData.ReadToEnd)
+                    cryptostreamDecr.Close()
+                    orignalFileData.Close()
+                    Writer.Close()
+                End Using
+            End Using
             Return True
         Catch Uca_err As Exception
             MsgBox("File decryption failure. Error = " & Uca_err.Message)
@@ -619,6 +621,8 @@ Module GeneralModule
             strArr = Split(srLine, ",")
             If Not (strArr.Length = 3 Or strArr.Length = 10 Or strArr.Length = 2 Or strArr.Length = 9) Then
                 MsgBox("Error in input file. Clear and start again")
+                sr.Close()
+                File.Delete(passTempFileName)
                 End
             End If
             If strArr.Length = 2 Then
@@ -700,6 +704,7 @@ Module GeneralModule
         File.Delete(passTempFileName)
         Application.DoEvents()
         passOpeningBalance += intOBalance
+        blnOpenBalanceFound = True
         Return blnOpenBalanceFound
     End Function
 
@@ -768,6 +773,8 @@ Module GeneralModule
         BitBlt(hdc_bm, 0, 0, MyForm.ClientSize.Width, MyForm.ClientSize.Height, hdc_form, 0, 0, SRCCOPY)
         frmGraphics.ReleaseHdc(hdc_form)
         bm_graphics.ReleaseHdc(hdc_bm)
+        frmGraphics.Dispose()
+        bm_graphics.Dispose()
         Return bm
     End Function
 
@@ -838,14 +845,17 @@ Module GeneralModule
                 strDefaultFolder = strDefaultFolder & strArr2(intfolderloopcount) & "\"
             Next
             Dim passTempFileName = strDefaultFolder & "t" & Format(Now, "hhmmssfff")
+            Dim sr As StreamReader = Nothing
             Try
                 Decrypt(strCurrentTransFileName, passTempFileName)
-                Dim sr As StreamReader = New StreamReader(passTempFileName)
+                sr = New StreamReader(passTempFileName)
                 srLine = sr.ReadLine()
                 Do Until srLine = Nothing
                     strArr = Split(srLine, ",")
                     If strArr.Length <> 8 Then
                         MsgBox("Error in transaction input file. File will be cleared so you can start again")
+                        sr.Close()
+                        File.Delete(passTempFileName)
                         File.Delete(strCurrentTransFileName)
                         End
                     End If
@@ -930,6 +940,8 @@ Module GeneralModule
                 Application.DoEvents()
             Catch
                 MsgBox("Transaction file is corrupt. The application will delete the current transaction file")
+                If sr IsNot Nothing Then sr.Close()
+                File.Delete(passTempFileName)
                 File.Delete(strCurrentTransFileName)
             End Try
         End If
