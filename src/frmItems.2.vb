@@ -130,6 +130,7 @@ Partial Public Class frmItems
                     End If
                     opf.Dispose()
                 Catch
+                    opf.Dispose()
                     If MsgBox("File could not be opened. Do you want to continue with no Budget information", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                         End
                     Else
@@ -154,7 +155,7 @@ Partial Public Class frmItems
         txtFile.Text = strCurrentFileName
         ' The transaction file sits beside the budget file, e.g. C:\B\Home.cfg gives
         ' C:\B\Home.trx.
-        strCurrentTransFileName = Replace(strCurrentFileName, ".cfg", ".trx")
+        strCurrentTransFileName = Path.ChangeExtension(strCurrentFileName, ".trx")
         LoadDGVTrans()
 
         SetFields(False)
@@ -195,195 +196,205 @@ Partial Public Class frmItems
         strDecryptedFile = strFolder + "v" + Format(Now, "hhmmssfff")
         Decrypt(passFileName, strDecryptedFile)
         srInput = New StreamReader(strDecryptedFile)
-        srLine = srInput.ReadLine
+        Try
+            srLine = srInput.ReadLine
 
-        ' If Not file is empty
-        Do Until srLine = Nothing
-
-            ' The header is "Budget for <name>;<balance>;Pword=<password>;<number>". Mid from 12
-            ' skips the 11 characters of "Budget for ", and Mid from 7 skips "Pword=".
-            If srLine.StartsWith("Budget for") Then
-                strArr = Split(srLine, ";")
-                If strArr.Length > 1 Then
-                    strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
-                    txtOpeningBalance.Text = strArr(1)
-                    If strArr(2) = "Pword=" Then
-                        strCurrentPassword = ""
-                    Else
-                        strCurrentPassword = Trim(Mid(strArr(2), 7, Len(strArr(2)) - 6))
-                    End If
-                    If Len(strArr(3)) = 0 Then
-                        glbUniqueNo = 0
-                    Else
-                        glbUniqueNo = strArr(3)
-                    End If
-                End If
-                txtFor.Text = strCustomer
-                If Not strCurrentPassword = "" Then
-                    Dim strPasswordGuess As String = "Unknown"
-                    ' The loop ends on a match or a blank entry. A wrong guess is reset to
-                    ' "Unknown" so the prompt repeats.
-                    Do Until strPasswordGuess = strCurrentPassword Or Trim(strPasswordGuess) = ""
-                        strPasswordGuess = Trim(InputBox("Enter the password for this file. Leave blank to exit", "Password entry"))
-                        If strPasswordGuess <> "" Then
-                            If strPasswordGuess = strCurrentPassword Then
-                                Exit Do
-                            End If
-                            MsgBox("Password does not match password for this file")
-                            strPasswordGuess = "Unknown"
-                        End If
-                    Loop
-                    ' A blank entry deletes the decrypted copy before ending, so the contents are
-                    ' never shown without the password.
-                    If strPasswordGuess = "" Then
-                        srInput.Close()
-                        srInput = Nothing
-                        File.Delete(strDecryptedFile)
-                        MsgBox("Password does not match password for file. Application is closing")
-                        End
-                    End If
-                End If
-                srLine = srInput.ReadLine
-            Else
-                ' With no header, placeholder values are used and this first line is read below as
-                ' an item line.
-                txtFor.Text = "XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
-                strCustomer = "XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
-                txtOpeningBalance.Text = "0"
-                strCurrentPassword = ""
-            End If
-
-            ' This inner loop reads every remaining line, so the outer loop normally runs only
-            ' once.
+            ' If Not file is empty
             Do Until srLine = Nothing
 
-                ' Loop through lines
-
-                strArr = Split(srLine, ",")
-                ' Only lines of 1, 2, 3, 8, 9 or 10 fields are accepted.
-                If Not (strArr.Length = 8 Or strArr.Length = 9 Or strArr.Length = 10 Or strArr.Length = 1 Or strArr.Length = 2 Or strArr.Length = 3) Then
-                    MsgBox("Error in input file. Clear and start again")
-                    End
-                End If
-                ' Lines of 2 and 9 fields get an empty leading field, making 3 and 10, so
-                ' strArr(0) is always the first column.
-                If strArr.Length = 2 Then
-                    srLine = "," + srLine
-
-                ElseIf strArr.Length = 9 Then
-                    srLine = "," + srLine
-                End If
-                strArr = Split(srLine, ",")
-
-                Dim NewRow As New DataGridViewRow
-
-                Dim NewCell As DataGridViewCell = New DataGridViewTextBoxCell
-                If Len(strArr(0)) = 0 Then
-                    NewCell.Value = ""
+                ' The header is "Budget for <name>;<balance>;Pword=<password>;<number>". Mid from 12
+                ' skips the 11 characters of "Budget for ", and Mid from 7 skips "Pword=".
+                If srLine.StartsWith("Budget for") Then
+                    strArr = Split(srLine, ";")
+                    If strArr.Length > 1 Then
+                        strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
+                        txtOpeningBalance.Text = strArr(1)
+                        If strArr.Length < 3 OrElse strArr(2) = "Pword=" Then
+                            strCurrentPassword = ""
+                        Else
+                            strCurrentPassword = Trim(Mid(strArr(2), 7, Len(strArr(2)) - 6))
+                        End If
+                        If strArr.Length < 4 OrElse Len(strArr(3)) = 0 Then
+                            glbUniqueNo = 0
+                        Else
+                            glbUniqueNo = strArr(3)
+                        End If
+                    End If
+                    txtFor.Text = strCustomer
+                    If Not strCurrentPassword = "" Then
+                        Dim strPasswordGuess As String = "Unknown"
+                        ' The loop ends on a match or a blank entry. A wrong guess is reset to
+                        ' "Unknown" so the prompt repeats.
+                        Do Until strPasswordGuess = strCurrentPassword Or Trim(strPasswordGuess) = ""
+                            strPasswordGuess = Trim(InputBox("Enter the password for this file. Leave blank to exit", "Password entry"))
+                            If strPasswordGuess <> "" Then
+                                If strPasswordGuess = strCurrentPassword Then
+                                    Exit Do
+                                End If
+                                MsgBox("Password does not match password for this file")
+                                strPasswordGuess = "Unknown"
+                            End If
+                        Loop
+                        ' A blank entry deletes the decrypted copy before ending, so the contents are
+                        ' never shown without the password.
+                        If strPasswordGuess = "" Then
+                            srInput.Close()
+                            srInput = Nothing
+                            File.Delete(strDecryptedFile)
+                            MsgBox("Password does not match password for file. Application is closing")
+                            End
+                        End If
+                    End If
+                    srLine = srInput.ReadLine
                 Else
-                    NewCell.Value = strArr(0)
-                End If
-                NewRow.Cells.Add(NewCell)
-
-                NewCell = New DataGridViewTextBoxCell
-                NewCell.Value = strArr(1)
-                ' Three-field lines are headings and subheadings and get the heading font.
-                If strArr.Length = 3 Or strArr.Length = 4 Then
-                    NewCell.Style.Font = hdgFont
+                    ' With no header, placeholder values are used and this first line is read below as
+                    ' an item line.
+                    txtFor.Text = "XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
+                    strCustomer = "XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
+                    txtOpeningBalance.Text = "0"
+                    strCurrentPassword = ""
                 End If
 
-                ' strWorkPeriod keeps the last heading seen, and each later row is recorded under
-                ' it in dgvValids.
-                If strArr(2) = "Heading" Then
-                    strWorkPeriod = strArr(1)
-                    Dim passColor As Color
-                    If Not IsDBNull(glbHeadingColor) Then
-                        If glbHeadingColor <> 0 Then
-                            passColor = Color.FromArgb(glbHeadingColor)
-                            NewCell.Style.BackColor = passColor
+                ' This inner loop reads every remaining line, so the outer loop normally runs only
+                ' once.
+                Do Until srLine = Nothing
+
+                    ' Loop through lines
+
+                    strArr = Split(srLine, ",")
+                    ' Only lines of 1, 2, 3, 8, 9 or 10 fields are accepted.
+                    If Not (strArr.Length = 8 Or strArr.Length = 9 Or strArr.Length = 10 Or strArr.Length = 1 Or strArr.Length = 2 Or strArr.Length = 3) Then
+                        MsgBox("Error in input file. Clear and start again")
+                        srInput.Close()
+                        File.Delete(strDecryptedFile)
+                        End
+                    End If
+                    ' Lines of 2 and 9 fields get an empty leading field, making 3 and 10, so
+                    ' strArr(0) is always the first column. A line of 1 field is a description
+                    ' alone, and gets an empty first and last field as well.
+                    If strArr.Length = 2 Then
+                        srLine = "," + srLine
+
+                    ElseIf strArr.Length = 9 Then
+                        srLine = "," + srLine
+                    ElseIf strArr.Length = 1 Then
+                        srLine = "," + srLine + ","
+                    End If
+                    strArr = Split(srLine, ",")
+
+                    Dim NewRow As New DataGridViewRow
+
+                    Dim NewCell As DataGridViewCell = New DataGridViewTextBoxCell
+                    If Len(strArr(0)) = 0 Then
+                        NewCell.Value = ""
+                    Else
+                        NewCell.Value = strArr(0)
+                        ' The count is at least the highest number a row holds, so a header
+                        ' without the count does not lead to a number being handed out twice.
+                        If Val(strArr(0)) > glbUniqueNo Then glbUniqueNo = Val(strArr(0))
+                    End If
+                    NewRow.Cells.Add(NewCell)
+
+                    NewCell = New DataGridViewTextBoxCell
+                    NewCell.Value = strArr(1)
+                    ' Three-field lines are headings and subheadings and get the heading font.
+                    If strArr.Length = 3 Or strArr.Length = 4 Then
+                        NewCell.Style.Font = hdgFont
+                    End If
+
+                    ' strWorkPeriod keeps the last heading seen, and each later row is recorded under
+                    ' it in dgvValids.
+                    If strArr(2) = "Heading" Then
+                        strWorkPeriod = strArr(1)
+                        Dim passColor As Color
+                        If Not IsDBNull(glbHeadingColor) Then
+                            If glbHeadingColor <> 0 Then
+                                passColor = Color.FromArgb(glbHeadingColor)
+                                NewCell.Style.BackColor = passColor
+                            End If
                         End If
                     End If
-                End If
 
-                NewRow.Cells.Add(NewCell)
-
-                NewCell = New DataGridViewTextBoxCell
-                NewCell.Value = strArr(2)
-                NewRow.Cells.Add(NewCell)
-
-                ' Only 10-field lines fill the seven amount and period columns; other rows have
-                ' just three cells.
-                If strArr.Length = 10 Then
-                    NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = FormatCell(strArr(3))
                     NewRow.Cells.Add(NewCell)
 
                     NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = strArr(4)
+                    NewCell.Value = strArr(2)
                     NewRow.Cells.Add(NewCell)
 
-                    NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = strArr(5)
-                    NewRow.Cells.Add(NewCell)
+                    ' Only 10-field lines fill the seven amount and period columns; other rows have
+                    ' just three cells.
+                    If strArr.Length = 10 Then
+                        NewCell = New DataGridViewTextBoxCell
+                        NewCell.Value = FormatCell(strArr(3))
+                        NewRow.Cells.Add(NewCell)
 
-                    NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = strArr(6)
-                    NewRow.Cells.Add(NewCell)
+                        NewCell = New DataGridViewTextBoxCell
+                        NewCell.Value = strArr(4)
+                        NewRow.Cells.Add(NewCell)
 
-                    NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = strArr(7)
-                    NewRow.Cells.Add(NewCell)
+                        NewCell = New DataGridViewTextBoxCell
+                        NewCell.Value = strArr(5)
+                        NewRow.Cells.Add(NewCell)
 
-                    NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = strArr(8)
-                    NewRow.Cells.Add(NewCell)
+                        NewCell = New DataGridViewTextBoxCell
+                        NewCell.Value = strArr(6)
+                        NewRow.Cells.Add(NewCell)
 
-                    NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = strArr(9)
-                    NewRow.Cells.Add(NewCell)
-                End If
+                        NewCell = New DataGridViewTextBoxCell
+                        NewCell.Value = strArr(7)
+                        NewRow.Cells.Add(NewCell)
 
-                ' Income colours the whole row, whereas the heading colour covers only the
-                ' description cell.
-                If strArr(2) = "Income" Then            ' If Income
-                    If Not IsDBNull(glbIncomeColor) Then
-                        If glbIncomeColor <> 0 Then
-                            Dim passColor As Color
-                            passColor = Color.FromArgb(glbIncomeColor)
-                            NewRow.DefaultCellStyle.BackColor = passColor
+                        NewCell = New DataGridViewTextBoxCell
+                        NewCell.Value = strArr(8)
+                        NewRow.Cells.Add(NewCell)
+
+                        NewCell = New DataGridViewTextBoxCell
+                        NewCell.Value = strArr(9)
+                        NewRow.Cells.Add(NewCell)
+                    End If
+
+                    ' Income colours the whole row, whereas the heading colour covers only the
+                    ' description cell.
+                    If strArr(2) = "Income" Then            ' If Income
+                        If Not IsDBNull(glbIncomeColor) Then
+                            If glbIncomeColor <> 0 Then
+                                Dim passColor As Color
+                                passColor = Color.FromArgb(glbIncomeColor)
+                                NewRow.DefaultCellStyle.BackColor = passColor
+                            End If
                         End If
                     End If
-                End If
 
 
-                dgv1.Rows.Add(NewRow)       ' Add Row to grid
+                    dgv1.Rows.Add(NewRow)       ' Add Row to grid
 
-                ' Add to validation array
-                Dim NewRecord As New DataGridViewRow
+                    ' Add to validation array
+                    Dim NewRecord As New DataGridViewRow
 
-                NewCell = New DataGridViewTextBoxCell
-                NewCell.Value = strArr(0)           ' Type
-                NewRecord.Cells.Add(NewCell)
-                NewCell = New DataGridViewTextBoxCell
-                NewCell.Value = strWorkPeriod       ' Current Heading
-                NewRecord.Cells.Add(NewCell)
-                NewCell = New DataGridViewTextBoxCell
-                NewCell.Value = strArr(1)           ' Description
-                NewRecord.Cells.Add(NewCell)
-                ' A row that cannot be added to dgvValids is skipped so loading carries on.
-                Try
-                    dgvValids.Rows.Add(NewRecord)       ' Add Row to grid
-                Catch ex As Exception
-                End Try
-                srLine = srInput.ReadLine
+                    NewCell = New DataGridViewTextBoxCell
+                    NewCell.Value = strArr(0)           ' Type
+                    NewRecord.Cells.Add(NewCell)
+                    NewCell = New DataGridViewTextBoxCell
+                    NewCell.Value = strWorkPeriod       ' Current Heading
+                    NewRecord.Cells.Add(NewCell)
+                    NewCell = New DataGridViewTextBoxCell
+                    NewCell.Value = strArr(1)           ' Description
+                    NewRecord.Cells.Add(NewCell)
+                    ' A row that cannot be added to dgvValids is skipped so loading carries on.
+                    Try
+                        dgvValids.Rows.Add(NewRecord)       ' Add Row to grid
+                    Catch ex As Exception
+                    End Try
+                    srLine = srInput.ReadLine
+                Loop
             Loop
-        Loop
+        Finally
+            srInput.Close()
+            srInput = Nothing
 
-        srInput.Close()
-        srInput = Nothing
-
-        ' The reader is closed first, because the copy cannot be deleted while it is open.
-        File.Delete(strDecryptedFile)
+            ' The reader is closed first, because the copy cannot be deleted while it is open.
+            File.Delete(strDecryptedFile)
+        End Try
         Application.DoEvents()
 
     End Sub

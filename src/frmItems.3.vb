@@ -153,7 +153,9 @@ Partial Public Class frmItems
                 newObjHdg = New DataGridViewTextBoxCell
                 newObjHdg.Value = ""
                 newRowHdg.Cells.Add(newObjHdg)
+                Dim blnDeclined As Boolean = blnNoAction
                 UpdateRow(newRowHdg)
+                If blnDeclined Then Exit Sub
                 blnChanged = True
                 blnUpdateExisting = False
                 blnNew = False
@@ -311,7 +313,11 @@ Partial Public Class frmItems
                             End If
                         End If
                     End If
+                    Dim blnDeclined As Boolean = blnNoAction
                     UpdateRow(newRow)
+                    ' A declined replace keeps the entry in the fields, and the items are not marked
+                    ' changed.
+                    If blnDeclined Then Exit Sub
                     ClearFields()
                     blnChanged = True
                     blnUpdateExisting = False

@@ -64,8 +64,8 @@ Partial Public Class frmItems
                      File.Delete(sfd1.FileName)
                      ' When an existing file is replaced, the .trx file beside it is removed as
                      ' well.
-                     If File.Exists(Replace(strFileName, ".cfg", ".trx")) Then
-                        File.Delete(Replace(strFileName, ".cfg", ".trx"))
+                     If File.Exists(Path.ChangeExtension(strFileName, ".trx")) Then
+                        File.Delete(Path.ChangeExtension(strFileName, ".trx"))
                      End If
                   Catch ex As Exception
                      MsgBox("File cannot be saved to the nominated directory. Try another directory")
@@ -137,7 +137,8 @@ Partial Public Class frmItems
       Next
 
       'Save the general Budget information to the file and then the individual items
-      oWrite.Write("Budget for " & txtFor.Text & ";" & Trim(txtOpeningBalance.Text) & ";Pword=" & GeneralModule.strCurrentPassword & ";" & Format(GeneralModule.glbUniqueNo, "00000") & ControlChars.NewLine)
+      ' A ";" in the name would split it from the balance on reading, so it is written as a space.
+      oWrite.Write("Budget for " & txtFor.Text.Replace(";", " ") & ";" & Trim(txtOpeningBalance.Text) & ";Pword=" & GeneralModule.strCurrentPassword & ";" & Format(GeneralModule.glbUniqueNo, "00000") & ControlChars.NewLine)
       ' dgvValids is rebuilt on every save with code, heading and description. strHeading holds
       ' the last Heading row above each row, so rows before any heading get a blank heading.
       dgvValids.Rows.Clear()
@@ -193,12 +194,12 @@ Partial Public Class frmItems
       System.Windows.Forms.Application.DoEvents()
 
       'Set the transaction file and the copy over the data to the new transaction file (it is saved separately)
-      GeneralModule.strCurrentTransFileName = Replace(GeneralModule.strCurrentFileName, ".cfg", ".trx")
+      GeneralModule.strCurrentTransFileName = Path.ChangeExtension(GeneralModule.strCurrentFileName, ".trx")
       ' The transaction file is only carried over when the budget was saved under a new name.
       If LCase(GeneralModule.strCurrentFileName) <> LCase(strOriginalName) Then
-         If File.Exists(Replace(strOriginalName, ".cfg", ".trx")) Then
+         If File.Exists(Path.ChangeExtension(strOriginalName, ".trx")) Then
             Try
-               File.Copy(Replace(strOriginalName, ".cfg", ".trx"), GeneralModule.strCurrentTransFileName, True) 
+               File.Copy(Path.ChangeExtension(strOriginalName, ".trx"), GeneralModule.strCurrentTransFileName, True) 
             Catch ex As Exception
                'Do nothing if there is a problem
             End Try
@@ -377,12 +378,13 @@ Partial Public Class frmItems
                cboType.Text = dgv1.Item(2, intBefore).Value
                txtAmt.Text = dgv1.Item(3, intBefore).Value
                cboPeriod.Text = dgv1.Item(4, intBefore).Value
-               nudRepeat.Value = dgv1.Item(5, intBefore).Value
+               nudRepeat.Value = Val(dgv1.Item(5, intBefore).Value)
                cboDaysPerWeek.Text = dgv1.Item(6, intBefore).Value
-               nudStartMonth.Value = dgv1.Item(7, intBefore).Value
-               nudEndMonth.Value = dgv1.Item(8, intBefore).Value
-               ' Column 9 must split into at least 12 parts, one for each monthly amount box.
-               strArray = Split(dgv1.Item(9, intBefore).Value, ":")
+               nudStartMonth.Value = Math.Max(Val(dgv1.Item(7, intBefore).Value), 1)
+               nudEndMonth.Value = Math.Max(Val(dgv1.Item(8, intBefore).Value), 1)
+               ' Column 9 gets twelve more colons, so it splits into at least 12 parts, one for each
+               ' monthly amount box; parts it lacks are blank.
+               strArray = Split(dgv1.Item(9, intBefore).Value & StrDup(12, ":"), ":")
                txtAmt1.Text = GeneralModule.FormatCell(strArray(0))
                txtAmt2.Text = GeneralModule.FormatCell(strArray(1))
                txtAmt3.Text = GeneralModule.FormatCell(strArray(2))

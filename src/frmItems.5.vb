@@ -191,7 +191,7 @@ Partial Public Class frmItems
             ' A file in the old folder moves with the .cfg and .trx files copied below. Replace
             ' is case-sensitive.
             If strOriginalstoragefolder <> "" Then strCurrentFileName = strCurrentFileName.Replace(strOriginalstoragefolder, glbDefaultFolder)
-            strCurrentTransFileName = Replace(strCurrentFileName, ".cfg", ".trx")
+            strCurrentTransFileName = Path.ChangeExtension(strCurrentFileName, ".trx")
             txtFile.Text = strCurrentFileName
             Call Save_Settings_Folder(glbDefaultFolder)
             ' Paths are compared without case because Windows paths are case-insensitive. The .cfg

@@ -46,16 +46,16 @@ Public Class ItemsTests
         Using a As New Answerer
             Dim f As frmItems = NewItems(a)
             Dim strCfg As String = f.txtFile.Text
-            f.txtFor.Text = "Bob"
+            f.txtFor.Text = "Bob;Sue"
             f.txtOpeningBalance.Text = "120"
             AddItem(f, "Car", "Spend", "800")
             a.Reply("This will save the budget information to the file " & strCfg, "Yes")
             f.btnSave.PerformClick()
             Forget()
             f.Close()
-            Assert.Equal({"Budget for Bob;120;Pword=;00001", "00001,Car,Spend,800,Yearly,1,,1,12,::::::::::::"}, ReadBudget(strCfg))
+            Assert.Equal({"Budget for Bob Sue;120;Pword=;00001", "00001,Car,Spend,800,Yearly,1,,1,12,::::::::::::"}, ReadBudget(strCfg))
             f = OpenItems(a, strCfg)
-            Assert.Equal("Bob", f.txtFor.Text)
+            Assert.Equal("Bob Sue", f.txtFor.Text)
             Assert.Equal("120", f.txtOpeningBalance.Text)
             Assert.Empty(a.Unexpected)
             f.Close()
@@ -315,7 +315,41 @@ Public Class ItemsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ReadingTakesANameAndBalanceHeaderALineOfOneFieldAndShortMonthsAndNumbersOn()
+        Using a As New Answerer
+            a.Reply("File could not be opened", "Yes")
+            Dim strCfg As String = MakeItemsBudget("Short", "Budget for Ann;250", "Extras", "00001,Rent,Spend,300,Monthly,1,,1,12,5:6")
+            Dim f As frmItems = OpenItems(a, strCfg)
+            Assert.Equal({"Ann", "250"}, {f.txtFor.Text, f.txtOpeningBalance.Text})
+            Assert.Equal({"Extras", "Rent"}, ItemsColumn(f, 1))
+            ClickRow(f, 0)
+            Assert.Equal("Extras", f.txtDesc.Text)
+            ClickRow(f, 1)
+            Assert.Equal({"5", "6", ""}, {f.txtAmt1.Text, f.txtAmt2.Text, f.txtAmt12.Text})
+            a.Reply("This will save", "Yes")
+            f.btnSave.PerformClick()
+            Forget()
+            Assert.Equal({"00002", "00001"}, ItemsColumn(f, 0))
+            Assert.Equal("Budget for Ann;250;Pword=;00002", ReadBudget(strCfg)(0))
+            Assert.Empty(a.Unexpected)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABudgetThatCannotBeReadLeavesNoPlainCopy()
+        Dim strBefore() As String = Directory.GetFiles(Folder, "v*")
+        Using a As New Answerer
+            a.Reply("File could not be opened", "Yes")
+            OpenItems(a, MakeItemsBudget("Semicolon", "Budget for Smith; Jones;0;Pword=;00001", "00001,Rent,Spend,300,Weekly,2,,1,12,::::::::::::")).Close()
+            Assert.Empty(a.Unexpected)
+        End Using
+        Assert.Equal(strBefore, Directory.GetFiles(Folder, "v*"))
+    End Sub
+
     Public Shared Sub WrongFieldCount()
+        Console.WriteLine("Folder " & Folder)
         Using a As New Answerer
             OpenItems(a, MakeItemsBudget("Wrong" & Process.GetCurrentProcess.Id, "Budget for Ann;0;Pword=;00001", "00001,Rent,Spend,300,Weekly"))
         End Using
@@ -327,5 +361,7 @@ Public Class ItemsTests
         Dim strOut As String = RunChild("ItemsTests.WrongFieldCount", intExit)
         Assert.Contains("Error in input file. Clear and start again", strOut)
         Assert.DoesNotContain("Scenario returned", strOut)
+        Dim strFolder As String = strOut.Split({vbLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Folder ")).Substring(7).Trim
+        Assert.Empty(Directory.GetFiles(strFolder, "v*"))
     End Sub
 End Class
