@@ -248,66 +248,71 @@ Partial Public Class frmMonthly
         strFile = strFolder & "v" & Format(Now(), "hhmmssfff")
         Decrypt(strReadIn, strFile)
         Dim objReader As New System.IO.StreamReader(strFile)
-        srLine = objReader.ReadLine
-        ' VB treats Nothing and an empty string as equal here, so a blank line ends reading just
-        ' as end of file does; any lines after a blank one are never loaded.
-        Do While srLine <> Nothing
-            ' The header line looks like "Budget for Home;250". Mid from position 12 skips the 11
-            ' characters of "Budget for ", leaving the name, and the part after ";" is the
-            ' starting balance.
-            If srLine.StartsWith("Budget for") Then
-                strArr = Split(srLine, ";")
-                ' Without a ";" the customer name and the balance box keep whatever they held
-                ' before.
-                If strArr.Length > 1 Then
-                    strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
-                    txtStartBalance.Text = strArr(1)
-                    ' Only an exact "0" is blanked; "0.00" is shown as written.
-                    If Not blnShowZeroes Then
-                        If txtStartBalance.Text = "0" Then
-                            txtStartBalance.Text = ""
+        Try
+            srLine = objReader.ReadLine
+            ' VB treats Nothing and an empty string as equal here, so a blank line ends reading just
+            ' as end of file does; any lines after a blank one are never loaded.
+            Do While srLine <> Nothing
+                ' The header line looks like "Budget for Home;250". Mid from position 12 skips the 11
+                ' characters of "Budget for ", leaving the name, and the part after ";" is the
+                ' starting balance.
+                If srLine.StartsWith("Budget for") Then
+                    strArr = Split(srLine, ";")
+                    ' Without a ";" the customer name and the balance box keep whatever they held
+                    ' before.
+                    If strArr.Length > 1 Then
+                        strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
+                        txtStartBalance.Text = strArr(1)
+                        ' Only an exact "0" is blanked; "0.00" is shown as written.
+                        If Not blnShowZeroes Then
+                            If txtStartBalance.Text = "0" Then
+                                txtStartBalance.Text = ""
+                            End If
                         End If
                     End If
+                    lblFor.Text = "Budget for " & strCustomer
+                    srLine = objReader.ReadLine
+                Else
+                    ' With no header line, a placeholder name is shown. The line is not consumed, so
+                    ' it is read as the first data row.
+                    lblFor.Text = "Budget for XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
+                    strCustomer = "XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
+                    txtStartBalance.Text = ""
                 End If
-                lblFor.Text = "Budget for " & strCustomer
-                srLine = objReader.ReadLine
-            Else
-                ' With no header line, a placeholder name is shown. The line is not consumed, so
-                ' it is read as the first data row.
-                lblFor.Text = "Budget for XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
-                strCustomer = "XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX"
-                txtStartBalance.Text = ""
-            End If
-            ' This inner loop reads every remaining line, so the outer loop body runs only once.
-            Do While srLine <> Nothing
-                strArr = Split(srLine, ",")
-                ' Only lines of 1, 2, 3, 9 or 10 comma-separated fields are accepted. Any other
-                ' count shows a message and End stops the whole application at once, without
-                ' closing forms.
-                If strArr.Length <> 9 And strArr.Length <> 10 And strArr.Length <> 1 And strArr.Length <> 2 And strArr.Length <> 3 Then
-                    MsgBox("Error in input file. Clear and start again")
-                    End
-                End If
-                ' 2-field and 9-field lines get an empty leading field so they line up with the
-                ' 3-field and 10-field layouts, e.g. "a,b" becomes ",a,b". 1-field lines are
-                ' passed on unpadded.
-                If strArr.Length = 2 Then
-                    srLine = "," & srLine
-                ElseIf strArr.Length = 9 Then
-                    srLine = "," & srLine
-                End If
-                ' Re-split so strArr matches the padded line handed to AddNewRow.
-                strArr = Split(srLine, ",")
-                Call AddNewRow(srLine)
-                srLine = objReader.ReadLine
-            Loop
+                ' This inner loop reads every remaining line, so the outer loop body runs only once.
+                Do While srLine <> Nothing
+                    strArr = Split(srLine, ",")
+                    ' Only lines of 1, 2, 3, 9 or 10 comma-separated fields are accepted. Any other
+                    ' count shows a message, deletes the decrypted copy (End runs no Finally) and End
+                    ' stops the whole application at once, without closing forms.
+                    If strArr.Length <> 9 And strArr.Length <> 10 And strArr.Length <> 1 And strArr.Length <> 2 And strArr.Length <> 3 Then
+                        MsgBox("Error in input file. Clear and start again")
+                        objReader.Close()
+                        File.Delete(strFile)
+                        End
+                    End If
+                    ' 2-field and 9-field lines get an empty leading field so they line up with the
+                    ' 3-field and 10-field layouts, e.g. "a,b" becomes ",a,b". 1-field lines are
+                    ' passed on unpadded.
+                    If strArr.Length = 2 Then
+                        srLine = "," & srLine
+                    ElseIf strArr.Length = 9 Then
+                        srLine = "," & srLine
+                    End If
+                    ' Re-split so strArr matches the padded line handed to AddNewRow.
+                    strArr = Split(srLine, ",")
+                    Call AddNewRow(srLine)
+                    srLine = objReader.ReadLine
+                Loop
 
-        Loop
-        objReader.Close()
-        objReader = Nothing
-        ' The reader must be closed before the delete, because Windows will not delete a file that
-        ' is still open.
-        File.Delete(strFile)
+            Loop
+        Finally
+            objReader.Close()
+            objReader = Nothing
+            ' The reader must be closed before the delete, because Windows will not delete a file that
+            ' is still open.
+            File.Delete(strFile)
+        End Try
         blnLoad = False
 
     End Sub

@@ -325,8 +325,9 @@ Partial Public Class frmMonthly
                 intTotal = intTotal + intAmt
                 Totals(strArr(2), intCount, intMthVal(intCount))
                 ' blnFinish is never set inside this loop, so the loop ends only through the Exit
-                ' While once the month passes intEnd.
-                While blnFinish = False
+                ' While once the month passes intEnd. A repeat below 1 would never move on, so such
+                ' an item is booked in its start month only.
+                While blnFinish = False And intNoWeeks > 0
                     intWeek = intWeek + CInt(strArr(5))
                     Do While intWeek > dblProgWeeks(intCount + 1)
 

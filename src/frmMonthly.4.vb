@@ -95,73 +95,74 @@ Partial Public Class frmMonthly
             sfd1.Filter = "All.csv|*.csv"
             If sfd1.ShowDialog() = DialogResult.OK Then
                 ' False overwrites any existing file of the same name instead of appending to it.
-                Dim objWriter As New System.IO.StreamWriter(Me.sfd1.FileName, False)
-                intDisplayColumn = 0
-                For intCol = 1 To 12
-                    intColLocation = 0
-                    intDGVcolumn = 0
-                    ' Finds the grid column whose DisplayIndex equals intCol, scanning from column
-                    ' 0, so the CSV follows the order the user sees after dragging columns. If no
-                    ' column has that display index, the scan runs past the last column and the
-                    ' exception lands in the Catch below.
-                    While intColLocation <> intCol
-                        intColLocation = Me.dgv1.Columns(intDGVcolumn).DisplayIndex
-                        intDisplayColumn = Me.dgv1.Columns(intDGVcolumn).Index
-                        ' array maps each output position (0-11) to a real column Index. Only
-                        ' elements 0 to 11 are used, although the array has 13.
-                        array(intCol - 1) = intDisplayColumn
-                        intDGVcolumn += 1
-                    End While
-                    strDataHeading(intCol - 1) = Me.dgv1.Columns(intDisplayColumn).HeaderText
-                Next
-                strPrintCard = "Description,"
-                strPrintCard &= strDataHeading(0) & ","
-                strPrintCard &= strDataHeading(1) & ","
-                strPrintCard &= strDataHeading(2) & ","
-                strPrintCard &= strDataHeading(3) & ","
-                strPrintCard &= strDataHeading(4) & ","
-                strPrintCard &= strDataHeading(5) & ","
-                strPrintCard &= strDataHeading(6) & ","
-                strPrintCard &= strDataHeading(7) & ","
-                strPrintCard &= strDataHeading(8) & ","
-                strPrintCard &= strDataHeading(9) & ","
-                strPrintCard &= strDataHeading(10) & ","
-                strPrintCard &= strDataHeading(11)
-                strPrintCard &= vbCrLf
-                objWriter.Write(strPrintCard)
-                For intRow = 0 To Me.dgv1.Rows.Count - 1
-                    ' Column 0 by Index is always written first as the description, whatever its
-                    ' display position. A value of Nothing concatenates as an empty field.
-                    strPrintCard = Me.dgv1.Item(0, intRow).Value & ","
-                    intCol = 0
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
-                    intCol += 1
-                    strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "")
+                Using objWriter As New System.IO.StreamWriter(Me.sfd1.FileName, False)
+                    intDisplayColumn = 0
+                    For intCol = 1 To 12
+                        intColLocation = 0
+                        intDGVcolumn = 0
+                        ' Finds the grid column whose DisplayIndex equals intCol, scanning from column
+                        ' 0, so the CSV follows the order the user sees after dragging columns. If no
+                        ' column has that display index, the scan runs past the last column and the
+                        ' exception lands in the Catch below.
+                        While intColLocation <> intCol
+                            intColLocation = Me.dgv1.Columns(intDGVcolumn).DisplayIndex
+                            intDisplayColumn = Me.dgv1.Columns(intDGVcolumn).Index
+                            ' array maps each output position (0-11) to a real column Index. Only
+                            ' elements 0 to 11 are used, although the array has 13.
+                            array(intCol - 1) = intDisplayColumn
+                            intDGVcolumn += 1
+                        End While
+                        strDataHeading(intCol - 1) = Me.dgv1.Columns(intDisplayColumn).HeaderText
+                    Next
+                    strPrintCard = "Description,"
+                    strPrintCard &= strDataHeading(0) & ","
+                    strPrintCard &= strDataHeading(1) & ","
+                    strPrintCard &= strDataHeading(2) & ","
+                    strPrintCard &= strDataHeading(3) & ","
+                    strPrintCard &= strDataHeading(4) & ","
+                    strPrintCard &= strDataHeading(5) & ","
+                    strPrintCard &= strDataHeading(6) & ","
+                    strPrintCard &= strDataHeading(7) & ","
+                    strPrintCard &= strDataHeading(8) & ","
+                    strPrintCard &= strDataHeading(9) & ","
+                    strPrintCard &= strDataHeading(10) & ","
+                    strPrintCard &= strDataHeading(11)
                     strPrintCard &= vbCrLf
                     objWriter.Write(strPrintCard)
-                Next
+                    For intRow = 0 To Me.dgv1.Rows.Count - 1
+                        ' Column 0 by Index is always written first as the description, whatever its
+                        ' display position, in quotes with its own quotes doubled. A value of Nothing
+                        ' gives an empty field.
+                        strPrintCard = strquote & Replace(Me.dgv1.Item(0, intRow).Value, strquote, strquote & strquote) & strquote & ","
+                        intCol = 0
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "") & ","
+                        intCol += 1
+                        strPrintCard &= Replace(Me.dgv1.Item(array(intCol), intRow).Value, ",", "")
+                        strPrintCard &= vbCrLf
+                        objWriter.Write(strPrintCard)
+                    Next
 
-                objWriter.Close()
+                End Using
                 If MsgBox("Do you want to open the file just created", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Dim pi As New System.Diagnostics.ProcessStartInfo
                     pi.FileName = sfd1.FileName

@@ -57,14 +57,15 @@ Partial Public Class frmMonthly
                         For intCounter = 0 To 12
                             strworkSubTotals &= dblSubTotals(intCounter).ToString.PadLeft(9)
                         Next
-                        e.Graphics.DrawString(strworkSubTotals, New Font("Courier New", _
-                            8, FontStyle.Regular), Brushes.Black, XCor, YCor)
+                        Using fntRow As New Font("Courier New", 8, FontStyle.Regular)
+                            e.Graphics.DrawString(strworkSubTotals, fntRow, Brushes.Black, XCor, YCor)
+                        End Using
                         YCor += 10
                     End If
 
-                    e.Graphics.DrawString(strwork, New Font("Courier New", 12, _
-                       FontStyle.Bold), Brushes.Black, _
-                       XCor, YCor)
+                    Using fntRow As New Font("Courier New", 12, FontStyle.Bold)
+                        e.Graphics.DrawString(strwork, fntRow, Brushes.Black, XCor, YCor)
+                    End Using
                     intNoOfLines = 0
                     For intCounter = 0 To 12
                         dblSubTotals(intCounter) = 0
@@ -88,9 +89,9 @@ Partial Public Class frmMonthly
                         ' columns right.
                         strwork &= dgv1.Item(intColNo, intPrintRow).Value.ToString.PadLeft(9)
                     Next
-                    e.Graphics.DrawString(strwork, New Font("Courier New", 8, _
-                      FontStyle.Regular), Brushes.Black, _
-                      XCor, YCor)
+                    Using fntRow As New Font("Courier New", 8, FontStyle.Regular)
+                        e.Graphics.DrawString(strwork, fntRow, Brushes.Black, XCor, YCor)
+                    End Using
                 End If
                 intPrintRow += 1
                 YCor += 10
@@ -306,6 +307,7 @@ Partial Public Class frmMonthly
         ' The detail report gets the same grid and opens modally.
         Dim frmMonthName As frmReportDetail = New frmReportDetail(dgv1, "")
         frmMonthName.ShowDialog()
+        frmMonthName.Dispose()
 
     End Sub
 

@@ -123,9 +123,9 @@ Partial Public Class frmMonthly
                     If IsNothing(dgv1.Item(13, intRNo).Value) = False Then
                         If IsNumeric(dgv1.Item(13, intRNo).Value) Then
                             For intO = 0 To 11
-                                ' Only a positive actual total keeps the actual colour. Zero or
-                                ' negative totals turn the cell white.
-                                If FindActual(CStr(intO), dgv1.Item(0, intRNo).Value) > 0 Then
+                                ' Any non-zero actual total, positive or negative, keeps the actual
+                                ' colour. A zero total turns the cell white.
+                                If FindActual(CStr(intO), dgv1.Item(0, intRNo).Value) <> 0 Then
                                     dgv1.Item(intO + 1, intRNo).Style.BackColor = clrActualBackground
 
                                 Else

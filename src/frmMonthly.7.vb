@@ -23,7 +23,8 @@ Partial Public Class frmMonthly
                     If strTransType = "Spend" Or strTransType = "Income" Then
                         ' need to find out if the entered value is a number or not
                         'only allow numeric entries
-                        If IsNumeric(dgv1(e.ColumnIndex, e.RowIndex).Value) Or Len(dgv1(e.ColumnIndex, e.RowIndex).Value) = 0 Then    'if it is numeric
+                        ' A number beyond the Integer range is refused like text, as CInt cannot hold it.
+                        If (IsNumeric(dgv1(e.ColumnIndex, e.RowIndex).Value) AndAlso Math.Abs(CDbl(dgv1(e.ColumnIndex, e.RowIndex).Value)) <= Integer.MaxValue) Or Len(dgv1(e.ColumnIndex, e.RowIndex).Value) = 0 Then    'if it is numeric
                             'is this + or - to be entered - need to test if it starts with a - sign or has bracketed value
                             'always enter negative numbers for spending and positive for income  index 0= column 1 + 1 
                             If Len(dgv1(e.ColumnIndex, e.RowIndex).Value) = 0 Then      'if user deleted existing entry

@@ -115,13 +115,15 @@ Public Class MonthlyTests
         Using a As New Answerer
             a.PickFile(strCsv).Reply("open the file just created", "Yes")
             Try
-                InSummary(MakeBudget("Home", Household), a, Sub(m) m.btnExport.PerformClick())
+                InSummary(MakeBudget("Home", Household.Concat({"00004,""Fun"" money,Spend,5,Monthly,1,,1,12,::::::::::::"}).ToArray), a, Sub(m) m.btnExport.PerformClick())
                 WaitFor(Function() File.Exists(strCsv & ".opened"))
             Finally
                 File.Delete(strMailcap)
             End Try
-            Assert.Equal({"Description,Jan,Feb,Mar,Apr,May,Jun,Jul,Aug,Sep,Oct,Nov,Dec", "Household" & New String(","c, 12),
-                          "Rent" & String.Concat(Enumerable.Repeat(",-1200", 12)), "Salary" & String.Concat(Enumerable.Repeat(",2000", 12))}, File.ReadAllLines(strCsv))
+            ' Each description is quoted, its own quotes doubled.
+            Assert.Equal({"Description,Jan,Feb,Mar,Apr,May,Jun,Jul,Aug,Sep,Oct,Nov,Dec", """Household""" & New String(","c, 12),
+                          """Rent""" & String.Concat(Enumerable.Repeat(",-1200", 12)), """Salary""" & String.Concat(Enumerable.Repeat(",2000", 12)),
+                          """""""Fun"""" money""" & String.Concat(Enumerable.Repeat(",-5", 12))}, File.ReadAllLines(strCsv))
             Assert.Empty(a.Unexpected)
         End Using
     End Sub
@@ -269,6 +271,27 @@ Public Class MonthlyTests
         End Using
     End Sub
 
+    Public Shared Sub UnreadableBudget()
+        Using a As New Answerer
+            a.Reply("Error in input file", "OK")
+            InSummary(Environment.GetEnvironmentVariable("SB_BUDGET"), a, Sub(m) Return)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BudgetTheSummaryCannotReadLeavesNoDecryptedCopy()
+        ' The main window loads both: a line of 8 fields ends the program in the summary, and a
+        ' Spend line of 3 fields fails in loading it.
+        For Each strLine As String In {"Gym,Spend,30,Monthly,1,,1,12", "00004,Misc,Spend"}
+            Dim strBudget As String = MakeBudget("Home", Household.Concat({strLine}).ToArray)
+            Environment.SetEnvironmentVariable("SB_BUDGET", strBudget)
+            Dim intExit As Integer
+            Dim strOut As String = RunChild("MonthlyTests.UnreadableBudget", intExit)
+            Assert.DoesNotContain("Scenario returned", strOut)
+            Assert.Equal({"Home.cfg"}, Directory.GetFiles(Path.GetDirectoryName(strBudget)).Select(Function(p) Path.GetFileName(p)))
+        Next
+    End Sub
+
     <Fact>
     Public Sub EachPeriodIsBookedInItsMonths()
         Dim rows As Dictionary(Of String, String) = Booked("1",
@@ -279,7 +302,8 @@ Public Class MonthlyTests
             "00006,Every6Weeks,Spend,90,Weekly,6,,1,12,::::::::::::",
             "00007,FiveDaysAWeek,Spend,4,Daily,0,5,1,6,::::::::::::",
             "00008,Every10Days,Spend,30,Daily,10,,1,12,::::::::::::",
-            "00009,Snacks,Spend,5,Daily,45,,1,12,::::::::::::")
+            "00009,Snacks,Spend,5,Daily,45,,1,12,::::::::::::",
+            "00010,NoRepeat,Spend,7,Weekly,0,,3,12,::::::::::::")
         Assert.Equal("", rows("messages"))
         Assert.Equal("||-600||||||||||-600", rows("Yearly"))
         Assert.Equal("|-100|||-100|||-100|||-100||-400", rows("Every3Months"))
@@ -291,6 +315,8 @@ Public Class MonthlyTests
         Assert.EndsWith("|-1080", rows("Every10Days"))
         ' Days 45 to 360: Feb, Mar, May, Jun, Aug, Sep, Nov and Dec.
         Assert.Equal("|-5|-5||-5|-5||-5|-5||-5|-5|-40", rows("Snacks"))
+        ' A weekly repeat of 0 (which the item screen refuses) books its start month only.
+        Assert.Equal("||-7||||||||||-7", rows("NoRepeat"))
     End Sub
 
     <Fact>
