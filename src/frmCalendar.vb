@@ -36,14 +36,16 @@ Public Class frmCalendar
 
     Private Sub frmCalendar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         blnLoad = True
-        ' "G" starts the year in month 1 and "F" in month 7; any other stored value is used as the
-        ' month number itself.
+        ' "G" starts the year in month 1 and "F" in month 7; any other numeric stored value is used
+        ' as the month number itself, and an empty or other one shows month 1.
         If glbCalendarType = "G" Then
             cboMonth.Text = "1"
         ElseIf glbCalendarType = "F" Then
             cboMonth.Text = "7"
-        Else
+        ElseIf IsNumeric(glbCalendarType) Then
             cboMonth.Text = glbCalendarType
+        Else
+            cboMonth.Text = "1"
         End If
 
         dgvMonths.Rows.Add()
@@ -66,7 +68,12 @@ Public Class frmCalendar
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' Stores the month number itself rather than a "G" or "F" code.
+        ' Stores the month number itself rather than a "G" or "F" code; an empty or invalid month
+        ' is not stored.
+        If Not IsNumeric(cboMonth.Text) OrElse CInt(cboMonth.Text) <= 0 OrElse CInt(cboMonth.Text) > 12 Then
+            MsgBox("Month must be in the range 1 to 12")
+            Exit Sub
+        End If
         Save_Settings_Calendar(cboMonth.Text)
         glbCalendarType = cboMonth.Text
         Me.Close()

@@ -119,6 +119,36 @@ Public Class ItemsSettingsTests
     End Sub
 
     <Fact>
+    Public Sub CalendarStoredEmptyOpensAtJanuaryAndOkKeepsAnInvalidMonthOut()
+        Dim preview As New List(Of String), stored As New List(Of String)
+        Dim strBefore As String = Get_Settings_Calendar()
+        Using a As New Answerer
+            Dim f As frmItems = NewItems(a)
+            a.Reply("Month must be in the range 1 to 12", "OK").Reply("Month must be in the range 1 to 12", "OK")
+            a.Reply("Month must be numeric", "OK").Reply("Month must be in the range 1 to 12", "OK")
+            glbCalendarType = ""
+            a.OnForm(Of frmCalendar)(Sub(c) c.BeginInvoke(Sub()
+                                                              preview.AddRange(c.dgvMonths.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(x.Value)))
+                                                              For Each s In {"13", "x"}
+                                                                  TypeAndLeave(c.cboMonth, s)
+                                                                  c.btnOK.PerformClick()
+                                                                  stored.Add(Get_Settings_Calendar())
+                                                              Next
+                                                              TypeAndLeave(c.cboMonth, "4")
+                                                              c.btnOK.PerformClick()
+                                                          End Sub))
+            f.SetCalendarTypeToolStripMenuItem.PerformClick()
+            Assert.Equal({"Jan", "Dec"}, {preview(0), preview(11)})
+            Assert.Equal({strBefore, strBefore}, stored)
+            Assert.Equal("Apr", f.lblMonth1.Text)
+            Save_Settings_Calendar("1")
+            glbCalendarType = "1"
+            Assert.Empty(a.Unexpected)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PasswordIsAskedOnOpenAndOnlyTheRightOneOpens()
         Dim strCfg As String = Path.Combine(Folder, "Locked.cfg")
         Dim strLeft As String = Nothing
