@@ -157,6 +157,8 @@ Public Class frmCallGraphs
         ' again.
         gr.ReleaseHdc(src_Device_Context)
         bm_gr.ReleaseHdc(dest_device_context)
+        gr.Dispose()
+        bm_gr.Dispose()
 
         Return return_bm
     End Function
@@ -293,12 +295,13 @@ Public Class frmCallGraphs
                     GraphData(i, 0) = PassProgressive(i)
                     GraphData(i, 1) = GraphHeader(i)
 
-                    ' Actuals here are indexed by row, not MonthSeq, and accumulated: with month
-                    ' sums 100 then -30, rows 0 and 1 hold 100 and 70.
+                    ' Actuals are accumulated month by month, each row taking the month of its
+                    ' heading through MonthSeq, from 0 at the opening: with month sums 100 then -30,
+                    ' rows 1 and 2 hold 100 and 70.
                     If i = 0 Then
-                        GraphData(i, 2) = glbASMthVal(i) + glbAIMthVal(i)
+                        GraphData(i, 2) = 0
                     Else
-                        GraphData(i, 2) = GraphData(i - 1, 2) + glbASMthVal(i) + glbAIMthVal(i)
+                        GraphData(i, 2) = GraphData(i - 1, 2) + glbASMthVal(MonthSeq(i - 1)) + glbAIMthVal(MonthSeq(i - 1))
                     End If
 
 
