@@ -269,11 +269,15 @@ Partial Public Class frmWhatIf
                     blnChangedFigures = False
                     Exit Sub
                 Case Is = "R"
-                    ' R goes back to the base worksheet, its opening balance and year 0.
+                    ' R goes back to the base worksheet, its opening balance (when ticked) and year 0.
                     CopyDGVToAnother(OriginalDGV1, dgv1)
 
 
-                    txtStartBalance.Text = passStartBalance
+                    If chkOpBal.Checked = True Then
+                        txtStartBalance.Text = FormatCellZeroString(passStartBalance)
+                    Else
+                        txtStartBalance.Text = ""
+                    End If
 
                     Call ZeroAllTotals()
                     CalculateTotals(dgv1)
@@ -327,7 +331,7 @@ Partial Public Class frmWhatIf
 
             blnPercentage = False
 
-            If dgv1(15, intRowIndex).Value = "Header" Then Continue For
+            If dgv1(15, intRowIndex).Value = "Heading" Then Continue For
 
             ' Column 0 is not cleared after use, so the same change is applied again at every
             ' recalculation, e.g. on each Next Year step.
@@ -853,6 +857,7 @@ Partial Public Class frmWhatIf
 
             If chkOpBal.Checked = False Then
                 txtStartBalance.Visible = False
+                lblOpBal.Visible = False
                 txtStartBalance.Text = ""
                 'Clear all the year values to zero
                 For intYearIndex = 0 To 31

@@ -14,8 +14,8 @@ Partial Public Class frmWhatIf
         If IsNumeric(txtGoToYear.Text) = True Then
             intValue = txtGoToYear.Text
             ' Thirty is the highest year that can be stored.
-            If intValue >= 31 Then ' Go To Value > 30
-                MsgBox("Go To year must be 30 or less")
+            If intValue >= 31 Or intValue < 0 Then ' Go To Value > 30 or below year 0
+                MsgBox("Go To year must be 30 or less and not negative")
                 txtGoToYear.Text = strOldGoTo
                 Exit Sub
             End If
@@ -82,9 +82,10 @@ Partial Public Class frmWhatIf
                         CalculateTotals(dgv1)
                         txtCurrentYear.Text = txtGoToYear.Text
                     Else
-                        ' Finds the first year whose stored grid does not match, which is where
-                        ' recalculation must resume.
-                        For intCurrentYear = CInt(txtCurrentYear.Text) To 30
+                        ' Finds the first year, from the current or the target year whichever is
+                        ' lower, whose stored grid does not match, which is where recalculation must
+                        ' resume.
+                        For intCurrentYear = Math.Min(CInt(txtCurrentYear.Text), intValue) To 30
                             If SingleYear(intCurrentYear).RowCount <> dgv1.RowCount Then
                                 Exit For
                             End If

@@ -165,16 +165,18 @@ Public Class WhatIfTests
     <Fact>
     Public Sub GoToYearStopsAtThirty()
         Dim got As String = ""
-        OnWhatIf(New Answerer().Reply("Go To year must be 30 or less", "OK"),
+        OnWhatIf(New Answerer().Reply("Go To year must be 30 or less", "OK").Reply("Go To year must be 30 or less", "OK"),
                  Sub(w)
                      TypeInCell(w, "Rent", 0, "1")
                      TypeInBox(w, w.txtGoToYear, "31")
                      got = w.txtCurrentYear.Text & w.txtGoToYear.Text & ";"
+                     TypeInBox(w, w.txtGoToYear, "-1")
+                     got &= w.txtCurrentYear.Text & w.txtGoToYear.Text & ";"
                      TypeInBox(w, w.txtGoToYear, "29")
                      TypeInBox(w, w.txtGoToYear, "30")
                      got &= w.txtCurrentYear.Text & ":" & w.dgv1(2, 1).Value
                  End Sub)
-        Assert.Equal("00;30:-130", got)
+        Assert.Equal("00;00;30:-130", got)
     End Sub
 
     <Fact>
