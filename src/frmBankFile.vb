@@ -93,6 +93,7 @@ Public Class frmBankFile
                 End If
             End If
         Catch ex As Exception
+            MsgBox("Bank file cannot be read. Error = " & ex.Message)
         End Try
     End Sub
     Private Sub SelectColumns()
@@ -119,13 +120,13 @@ Public Class frmBankFile
             strError = strError & "Date, Value and Description column numbers must be entered" & vbNewLine
         End If
         If Len(strError) = 0 Then
-            If (txtDateCol.Text < 1) Or txtDateCol.Text > (intMaxColumns.ToString) Then
+            If Not IsNumeric(txtDateCol.Text) OrElse ((txtDateCol.Text < 1) Or txtDateCol.Text > intMaxColumns) Then
                 strError = strError & "Column for date not a valid number" & vbNewLine
             End If
-            If (txtValueCol.Text < 1) Or txtValueCol.Text > (intMaxColumns.ToString) Then
+            If Not IsNumeric(txtValueCol.Text) OrElse ((txtValueCol.Text < 1) Or txtValueCol.Text > intMaxColumns) Then
                 strError = strError & "Column for value not a valid number" & vbNewLine
             End If
-            If (txtDescCol.Text < 1) Or (txtDescCol.Text > intMaxColumns.ToString) Then
+            If Not IsNumeric(txtDescCol.Text) OrElse ((txtDescCol.Text < 1) Or (txtDescCol.Text > intMaxColumns)) Then
                 strError = strError & "Column for description not a valid number" & vbNewLine
             End If
         End If
@@ -143,10 +144,12 @@ Public Class frmBankFile
                 'Test for d/m date and m/d date
                 If Not IsNothing(dgvBank(CInt(txtDateCol.Text - 1), a).Value) Then
                     resultdate = Split(dgvBank(CInt(txtDateCol.Text) - 1, a).Value, "/")
-                    If resultdate.Length <> 3 Then
+                    ' A header in row 0, which has no date, is passed over as in the single-row
+                    ' checks below.
+                    If resultdate.Length <> 3 And Not (a = 0 And count = 1) Then
                         strError = strError & "Date in selected file is not in correct format. Must have 2 '/' characters"
                         Exit For
-                    Else
+                    ElseIf resultdate.Length = 3 Then
                         ' If any one row fails day-first, the whole file is read month-first. For
                         ' example, "03/15/2017" has 15 > 12 and forces MM/dd, while "05/06/2017"
                         ' counts as day-first.

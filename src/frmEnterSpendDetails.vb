@@ -133,8 +133,13 @@ Public Class frmEnterSpendDetails
                     ' Any other field count ends the whole application, not just this form.
                     If Not (strArr.Length = 10 Or strArr.Length = 1 Or strArr.Length = 3 Or strArr.Length = 9 Or strArr.Length = 2) Then
                         MsgBox("Error in input file. Clear and start again")
+                        TextFileReader.Close()
+                        File.Delete(strNewFile)
                         End
                     End If
+                    ' Lines of 2 and 9 fields have no unique number; an empty first field lines
+                    ' them up with the 3 and 10 field layouts, as the budget screens read them.
+                    If strArr.Length = 2 Or strArr.Length = 9 Then strArr = Split("," & srLine, ",")
                     ' AddNewRow reads the fields from strArr, split just above, not from its
                     ' argument, so the split must stay before this call.
                     AddNewRow(srLine)
@@ -601,6 +606,7 @@ Public Class frmEnterSpendDetails
         ' The dialog result is read as five comma-separated fields: the file path, the date, value
         ' and description column numbers, and the date format.
         b = Split(fcBankFile.ShowDialog(), ",")
+        fcBankFile.Dispose()
 
         txtbankfile.Text = b(0)
         txtDateCol.Text = b(1)
@@ -621,23 +627,25 @@ Public Class frmEnterSpendDetails
                 sr = sr.Replace(strquote, "")
                 sr = System.Text.RegularExpressions.Regex.Replace(sr, " {2,}", " ")
                 b = Split(sr, ",")
-                ' Column numbers are entered counting from 1, hence the minus one.
-                strDate = b(CInt(txtDateCol.Text) - 1)
-                datTest = DateTime.ParseExact(strDate, glbDateCSVFormat, Nothing)
-                strDate = Format(datTest, "MM")
-                If IsNumeric(b(CInt(txtValueCol.Text) - 1)) Then
-                    dblValue = CDbl(b(CInt(txtValueCol.Text) - 1))
-                    ' Values are stored unsigned; income or spend comes from the budget item type,
-                    ' not from the sign.
-                    If dblValue < 0 Then dblValue = dblValue * -1
-                Else
-                    dblValue = 0
-                End If
-                ' Bank months run 1 to 12 and strPassMonthNo from 0, e.g. rows dated in month "03"
-                ' are kept when strPassMonthNo is "02".
-                If CInt(strDate) = CInt(strPassMonthNo) + 1 Then
-                    strDate = Format(datTest, glbDateDisplayedFormat)
-                    dgv3.Rows.Add({strDate, FormatNumber(dblValue, 2, , TriState.False), b(CInt(txtDescCol.Text) - 1)})
+                ' Column numbers are entered counting from 1, hence the minus one. A line too short
+                ' for the columns, or without a date in its date column (a header), is left out.
+                If b.Length >= Math.Max(CInt(txtDateCol.Text), Math.Max(CInt(txtValueCol.Text), CInt(txtDescCol.Text))) AndAlso _
+                   DateTime.TryParseExact(b(CInt(txtDateCol.Text) - 1), glbDateCSVFormat, Nothing, Globalization.DateTimeStyles.None, datTest) Then
+                    strDate = Format(datTest, "MM")
+                    If IsNumeric(b(CInt(txtValueCol.Text) - 1)) Then
+                        dblValue = CDbl(b(CInt(txtValueCol.Text) - 1))
+                        ' Values are stored unsigned; income or spend comes from the budget item type,
+                        ' not from the sign.
+                        If dblValue < 0 Then dblValue = dblValue * -1
+                    Else
+                        dblValue = 0
+                    End If
+                    ' Bank months run 1 to 12 and strPassMonthNo from 0, e.g. rows dated in month "03"
+                    ' are kept when strPassMonthNo is "02".
+                    If CInt(strDate) = CInt(strPassMonthNo) + 1 Then
+                        strDate = Format(datTest, glbDateDisplayedFormat)
+                        dgv3.Rows.Add({strDate, FormatNumber(dblValue, 2, , TriState.False), b(CInt(txtDescCol.Text) - 1)})
+                    End If
                 End If
                 sr = TextFileReader.ReadLine()
             End While

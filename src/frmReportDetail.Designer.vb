@@ -94,7 +94,7 @@ Partial Class frmReportDetail
         Me.btnExport.Name = "btnExport"
         Me.btnExport.Size = New System.Drawing.Size(106, 24)
         Me.btnExport.TabIndex = 4
-        Me.btnExport.Text = "E&xport"
+        Me.btnExport.Text = "&Export"
         Me.btnExport.UseVisualStyleBackColor = True
         '
         'sfd1

@@ -451,9 +451,9 @@ Public Class frmReportDetail
                     End If
                     ' A match exits before these defaults are set; only when nothing matches does
                     ' the last pass leave the Unknown values.
-                    strTemp = "999999"
-                    strHeading = "Unknown"
-                    strName = "Unknown"
+                    strTemp = "99999"
+                    strHeading = "Unknown".PadRight(40)
+                    strName = "Unknown".PadRight(40)
                 Next
 
                 ' The PO field is filled on transaction lines, and this is what the page handler

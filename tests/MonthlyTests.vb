@@ -213,11 +213,14 @@ Public Class MonthlyTests
         Dim strCsv As String = Path.Combine(Path.GetTempPath, UniqueName() & ".csv")
         Using a As New Answerer
             a.PickFile(strCsv).Reply("open the file just created", "No")
-            Within(Of frmReportDetail)(a, Sub(r) r.btnExport.PerformClick())
-            InSummary(MakeBudget("Home", Household, Paid), a, Sub(m) m.btnPrintDetail.PerformClick())
+            ' Exported by the Alt key shown on the button; a payment of an item no longer in the
+            ' budget is exported under Unknown.
+            Within(Of frmReportDetail)(a, Sub(r) CallPrivate(r, "ProcessMnemonic", r.btnExport.Text(r.btnExport.Text.IndexOf("&") + 1)))
+            InSummary(MakeBudget("Home", Household, Paid.Concat({"01,06/02,Old,Gone,GonePaid,Spend,75,00050"}).ToArray), a, Sub(m) m.btnPrintDetail.PerformClick())
             Dim lines() As String = File.ReadAllLines(strCsv)
             Assert.Contains("Feb,Household,Rent,Spend,1200,,,", lines)
             Assert.Contains(lines, Function(l) l.StartsWith("Feb,Household,Rent,Spend,,") AndAlso l.EndsWith(",FebRentPaid,1200.00,"))
+            Assert.Contains("Feb,Unknown,Unknown,Spend,,06/02,GonePaid,75.00,", lines)
             Assert.Empty(a.Unexpected)
         End Using
     End Sub

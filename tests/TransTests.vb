@@ -149,7 +149,7 @@ Public Class TransTests
             Later(Of frmBankFile)(a, Sub(b)
                                          b.btnSelect.PerformClick()
                                          b.btnAccept.PerformClick()
-                                     End Sub, True)
+                                     End Sub)
         End If
         e.btnSelect.PerformClick()
     End Sub
@@ -197,6 +197,66 @@ Public Class TransTests
                                                            Assert.Equal(2, Column(e.dgv3, 0).Length)
                                                            e.btnExit.PerformClick()
                                                        End Sub))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BankFileHeaderAndShortLinesAreLeftOut()
+        Dim strDir As String = MakeTransBudget()
+        Using a As New Answerer
+            a.Reply("minimum of 3 columns", "OK")
+            WithBudget(strDir, a, Sub(f) OnMarch(f, a, Sub(e)
+                                                           LocateBankFile(e, a, "Date,Value,Description", "05/03/2024,-45.20,Supermarket", "31/03/2024,-5")
+                                                           Assert.Equal({"05/03/2024"}, Column(e.dgv3, 0))
+                                                           e.btnExit.PerformClick()
+                                                       End Sub))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LocateBankFileTellsOfAFileOrColumnItCannotUse()
+        Dim strCsv As String = Path.Combine(StorageRoot, "bank" & Guid.NewGuid.ToString("N") & ".csv")
+        File.WriteAllLines(strCsv, {"05/03/2024,-45.20,Supermarket"})
+        Using a As New Answerer
+            a.PickFile(strCsv).Reply("cannot be read", "OK").PickFile(strCsv)
+            a.Reply("Column for date not a valid number", "OK").Reply("Column for value not a valid number", "OK")
+            WithBudget(MakeTransBudget(), a, Sub(f) OnMarch(f, a, Sub(e)
+                                                                      Later(Of frmBankFile)(a, Sub(b)
+                                                                                                   ' Locked, as by a spreadsheet that has it open.
+                                                                                                   Using New FileStream(strCsv, FileMode.Open, FileAccess.Read, FileShare.None)
+                                                                                                       b.btnSelect.PerformClick()
+                                                                                                   End Using
+                                                                                                   b.btnSelect.PerformClick()
+                                                                                                   b.txtDateCol.Text = "a"
+                                                                                                   b.btnAccept.PerformClick()
+                                                                                                   b.txtDateCol.Text = "1"
+                                                                                                   b.txtValueCol.Text = "10"
+                                                                                                   b.btnAccept.PerformClick()
+                                                                                                   b.txtValueCol.Text = "2"
+                                                                                                   b.btnAccept.PerformClick()
+                                                                                               End Sub, True)
+                                                                      e.btnSelect.PerformClick()
+                                                                      Assert.Equal({"05/03/2024"}, Column(e.dgv3, 0))
+                                                                      e.btnExit.PerformClick()
+                                                                  End Sub))
+            Assert.Equal(3, a.Seen.Where(Function(s) s.Contains("cannot be read") OrElse s.Contains("not a valid number")).Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnterMoneyDetailsListsBudgetLinesWithoutTheirNumber()
+        Dim strDir As String = MakeTransBudget()
+        WriteEncrypted(Path.Combine(strDir, "Budget.cfg"), {"Budget for Test;0;Pword=;00002", "00001,Household,Heading",
+                       "00002,Rent,Spend,1200,Monthly,0,0,1,12,::::::::::::", "Savings,Heading", "Bonus,Income,100,Monthly,0,0,1,12,::::::::::::"})
+        Using a As New Answerer
+            WithBudget(strDir, a, Sub(f)
+                                      Using e As New frmEnterSpendDetails("Mar", "08/03 to 14/03")
+                                          e.Show()
+                                          Assert.Equal({"Household", "Rent", "Savings", "Bonus"}, Column(e.dgv1, 1))
+                                          Assert.Equal({"", "S", "", "I"}, Column(e.dgv1, 2))
+                                      End Using
+                                  End Sub)
+            Assert.Empty(a.Unexpected)
         End Using
     End Sub
 
