@@ -463,7 +463,8 @@ Public Class frmEnterSpendDetails
             For intLevel2 = 0 To dgv2.Rows.Count - 2
                 ' Each saved line has eight fields: month index, date, heading, item, description,
                 ' type, value and unique no. The "heading/item" text is split back into two
-                ' fields; with no slash, or more than one, both are written empty.
+                ' fields; with no slash, or more than one, both are written empty. A comma typed into
+                ' a description cell is dropped, as from the Description box.
                 strHold = strPassMonthNo & ","
                 strHold = strHold & dgv2(1, intLevel2).Value & ","
                 Dim sarr() As String = Split(CStr(dgv2(2, intLevel2).Value), "/")
@@ -472,7 +473,7 @@ Public Class frmEnterSpendDetails
                 Else
                     strHold = strHold & ",,"
                 End If
-                strHold = strHold & dgv2(3, intLevel2).Value & ","
+                strHold = strHold & Replace(CStr(dgv2(3, intLevel2).Value), ",", "") & ","
                 strHold = strHold & dgv2(4, intLevel2).Value & ","
                 strHold = strHold & Trim(dgv2(5, intLevel2).Value) & ","
                 strHold = strHold & dgv2(6, intLevel2).Value

@@ -59,6 +59,28 @@ Public Class TransTests
         End Using
     End Sub
 
+    Public Shared Sub CommaInADescriptionCell()
+        Using a As New Answerer
+            a.Reply("Information has been saved", "OK")
+            WithBudget(Environment.GetEnvironmentVariable("SB_TRX_DIR"), a, Sub(f) Call New TransTests().OnMarch(f, a, Sub(e)
+                                                                                                                      e.dgv2(3, 0).Value = "Rent, March"
+                                                                                                                      e.btnSave.PerformClick()
+                                                                                                                      e.btnExit.PerformClick()
+                                                                                                                  End Sub))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ACommaTypedIntoADescriptionCellIsNotSaved()
+        Dim strDir As String = MakeTransBudget("02,05/03,Household,Rent,March rent,Spend,1200.00,00002")
+        Environment.SetEnvironmentVariable("SB_TRX_DIR", strDir)
+        ' Run apart: without the comma dropped, reading the saved file back ends the program.
+        Dim intExit As Integer
+        Dim strOut As String = RunChild("TransTests.CommaInADescriptionCell", intExit)
+        Assert.Contains("Scenario returned", strOut)
+        Assert.Equal({"02,05/03,Household,Rent,Rent March,Spend,1200.00,00002"}, ReadEncrypted(Path.Combine(strDir, "Budget.trx")))
+    End Sub
+
     <Fact>
     Public Sub AWeekKeepsTheOwnDatesOfATransactionAndABankLineOutsideIt()
         Dim strDir As String = MakeTransBudget("02,20/03,Household,Rent,March rent,Spend,1200.00,00002")
