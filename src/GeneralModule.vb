@@ -865,7 +865,7 @@ Module GeneralModule
                     strItem = ""
                     intValsLoopCount = 0
                     For intValsLoopCount = 0 To dgvValids.RowCount - 2
-                        If CInt(strArr(7)) = CInt(dgvValids(0, intValsLoopCount).Value) Then
+                        If CInt(strArr(7)) = Val(dgvValids(0, intValsLoopCount).Value) Then
                             blnFound = True
                             strGroup = dgvValids(1, intValsLoopCount).Value
                             strItem = dgvValids(2, intValsLoopCount).Value

@@ -267,7 +267,8 @@ Public Class TransTests
 
     <Fact>
     Public Sub EnterMoneyDetailsListsBudgetLinesWithoutTheirNumber()
-        Dim strDir As String = MakeTransBudget()
+        ' A payment to an item no longer in the budget is looked for past the lines without a number.
+        Dim strDir As String = MakeTransBudget("02,06/03,Household,Gone,Old item paid,Spend,75.00,00009")
         WriteEncrypted(Path.Combine(strDir, "Budget.cfg"), {"Budget for Test;0;Pword=;00002", "00001,Household,Heading",
                        "00002,Rent,Spend,1200,Monthly,0,0,1,12,::::::::::::", "Savings,Heading", "Bonus,Income,100,Monthly,0,0,1,12,::::::::::::"})
         Using a As New Answerer
