@@ -620,37 +620,40 @@ Public Class frmEnterSpendDetails
             TextFileReader = New StreamReader(txtbankfile.Text)
 
 
-            Dim sr As String = ""
-            sr = TextFileReader.ReadLine()
-            While sr <> Nothing
-
-                ' Quotes are stripped and runs of spaces collapsed before splitting on commas.
-                sr = sr.Replace(strquote, "")
-                sr = System.Text.RegularExpressions.Regex.Replace(sr, " {2,}", " ")
-                b = Split(sr, ",")
-                ' Column numbers are entered counting from 1, hence the minus one. A line too short
-                ' for the columns, or without a date in its date column (a header), is left out.
-                If b.Length >= Math.Max(CInt(txtDateCol.Text), Math.Max(CInt(txtValueCol.Text), CInt(txtDescCol.Text))) AndAlso _
-                   DateTime.TryParseExact(b(CInt(txtDateCol.Text) - 1), glbDateCSVFormat, Nothing, Globalization.DateTimeStyles.None, datTest) Then
-                    strDate = Format(datTest, "MM")
-                    If IsNumeric(b(CInt(txtValueCol.Text) - 1)) Then
-                        dblValue = CDbl(b(CInt(txtValueCol.Text) - 1))
-                        ' Values are stored unsigned; income or spend comes from the budget item type,
-                        ' not from the sign.
-                        If dblValue < 0 Then dblValue = dblValue * -1
-                    Else
-                        dblValue = 0
-                    End If
-                    ' Bank months run 1 to 12 and strPassMonthNo from 0, e.g. rows dated in month "03"
-                    ' are kept when strPassMonthNo is "02".
-                    If CInt(strDate) = CInt(strPassMonthNo) + 1 Then
-                        strDate = Format(datTest, glbDateDisplayedFormat)
-                        dgv3.Rows.Add({strDate, FormatNumber(dblValue, 2, , TriState.False), b(CInt(txtDescCol.Text) - 1)})
-                    End If
-                End If
+            Try
+                Dim sr As String = ""
                 sr = TextFileReader.ReadLine()
-            End While
-            TextFileReader.Close()
+                While sr <> Nothing
+
+                    ' Quotes are stripped and runs of spaces collapsed before splitting on commas.
+                    sr = sr.Replace(strquote, "")
+                    sr = System.Text.RegularExpressions.Regex.Replace(sr, " {2,}", " ")
+                    b = Split(sr, ",")
+                    ' Column numbers are entered counting from 1, hence the minus one. A line too short
+                    ' for the columns, or without a date in its date column (a header), is left out.
+                    If b.Length >= Math.Max(CInt(txtDateCol.Text), Math.Max(CInt(txtValueCol.Text), CInt(txtDescCol.Text))) AndAlso _
+                       DateTime.TryParseExact(b(CInt(txtDateCol.Text) - 1), glbDateCSVFormat, Nothing, Globalization.DateTimeStyles.None, datTest) Then
+                        strDate = Format(datTest, "MM")
+                        If IsNumeric(b(CInt(txtValueCol.Text) - 1)) Then
+                            dblValue = CDbl(b(CInt(txtValueCol.Text) - 1))
+                            ' Values are stored unsigned; income or spend comes from the budget item type,
+                            ' not from the sign.
+                            If dblValue < 0 Then dblValue = dblValue * -1
+                        Else
+                            dblValue = 0
+                        End If
+                        ' Bank months run 1 to 12 and strPassMonthNo from 0, e.g. rows dated in month "03"
+                        ' are kept when strPassMonthNo is "02".
+                        If CInt(strDate) = CInt(strPassMonthNo) + 1 Then
+                            strDate = Format(datTest, glbDateDisplayedFormat)
+                            dgv3.Rows.Add({strDate, FormatNumber(dblValue, 2, , TriState.False), b(CInt(txtDescCol.Text) - 1)})
+                        End If
+                    End If
+                    sr = TextFileReader.ReadLine()
+                End While
+            Finally
+                TextFileReader.Close()
+            End Try
             TextFileReader = Nothing
             dgv3.Enabled = True
         End If

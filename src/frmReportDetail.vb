@@ -195,77 +195,80 @@ Public Class frmReportDetail
 
                 ' Line layout by 1-based position: 1-2 month code, 3-7 row counter, 8-47 group,
                 ' 48-87 item, 88-93 type, 94-98 PO, 99-158 description, 159-168 amount.
-                For intD = 0 To lstDtls.Items.Count - 1
+                Try
+                    For intD = 0 To lstDtls.Items.Count - 1
 
-                    strAmount = Trim(Mid(lstDtls.Items(intD), 8, 40))                   'Group name
+                        strAmount = Trim(Mid(lstDtls.Items(intD), 8, 40))                   'Group name
 
-                    strCheckNo = Trim(Mid(lstDtls.Items(intD), 48, 40))                 'Budget item name
+                        strCheckNo = Trim(Mid(lstDtls.Items(intD), 48, 40))                 'Budget item name
 
-                    strCostCode = Trim(Mid(lstDtls.Items(intD), 88, 6))
+                        strCostCode = Trim(Mid(lstDtls.Items(intD), 88, 6))
 
-                    strPO = Trim(Mid(lstDtls.Items(intD), 94, 5))                       'PO if applicable 
+                        strPO = Trim(Mid(lstDtls.Items(intD), 94, 5))                       'PO if applicable 
 
-                    strDesc = Trim(Mid(lstDtls.Items(intD), 99, 60))                    'Description of the transaction
+                        strDesc = Trim(Mid(lstDtls.Items(intD), 99, 60))                    'Description of the transaction
 
-                    strItemNo = Trim(Mid(lstDtls.Items(intD), 159, 10))                 'Payment total received or expensed
+                        strItemNo = Trim(Mid(lstDtls.Items(intD), 159, 10))                 'Payment total received or expensed
 
-                    ' A heading or item whose month header matched no name carries a blank month
-                    ' code here, and CInt then throws into the outer Catch, which ends the export.
-                    intM = CInt(Trim(Mid(lstDtls.Items(intD), 1, 2)))                   'Month number
+                        ' A heading or item whose month header matched no name carries a blank month
+                        ' code here, and CInt then throws into the outer Catch, which ends the export.
+                        intM = CInt(Trim(Mid(lstDtls.Items(intD), 1, 2)))                   'Month number
 
-                    strDate = glbMonthNamesG(intM).PadRight(3) + ","                    'Month name
+                        strDate = glbMonthNamesG(intM).PadRight(3) + ","                    'Month name
 
-                    strDate = strDate & strAmount + ","             'Group name
+                        strDate = strDate & strAmount + ","             'Group name
 
-                    strDate = strDate & strCheckNo + ","            'Budget item name
+                        strDate = strDate & strCheckNo + ","            'Budget item name
 
-                    strDate = strDate & strCostCode + ","
+                        strDate = strDate & strCostCode + ","
 
-                    ' Rows without a PO (headings and budget rows) put their amount in the fifth
-                    ' column. Transaction rows leave that column empty and write the amount after
-                    ' the description.
-                    If strPO = "" Then
-                        strDate = strDate & strItemNo.Replace(",", "")
+                        ' Rows without a PO (headings and budget rows) put their amount in the fifth
+                        ' column. Transaction rows leave that column empty and write the amount after
+                        ' the description.
+                        If strPO = "" Then
+                            strDate = strDate & strItemNo.Replace(",", "")
 
-                        strDate = strDate & strPO + ","                         'No PO number
+                            strDate = strDate & strPO + ","                         'No PO number
 
-                        If IsNumeric(strDesc) Then
-                            strDate = strDate & "'" & strDesc & "',"            'Escape the budget value and the amount
+                            If IsNumeric(strDesc) Then
+                                strDate = strDate & "'" & strDesc & "',"            'Escape the budget value and the amount
+                            Else
+                                strDate = strDate & strDesc + ","            'Escape the budget value and the amount
+                            End If
+
+                            strDate = strDate & ","
                         Else
-                            strDate = strDate & strDesc + ","            'Escape the budget value and the amount
+                            strDate = strDate & ","
+                            strDate = strDate & strPO + ","                         'No PO number
+
+                            If IsNumeric(strDesc) Then
+                                strDate = strDate & "'" & strDesc & "',"            'Escape the budget value and the amount
+                            Else
+                                strDate = strDate & strDesc + ","            'Escape the budget value and the amount
+                            End If
+
+                            ' "########.00" gives two decimals with no grouping and no leading zero,
+                            ' e.g. 1234.5 becomes "1234.50" and 0.5 becomes ".50".
+                            If IsNumeric(strItemNo) Then                                'Format the amount 
+                                strItemNo = Format(CDbl(strItemNo), "########.00")
+                            End If
+                            strDate = strDate & strItemNo + ","            'Escape the budget value and the amount
                         End If
 
-                        strDate = strDate & ","
-                    Else
-                        strDate = strDate & ","
-                        strDate = strDate & strPO + ","                         'No PO number
 
-                        If IsNumeric(strDesc) Then
-                            strDate = strDate & "'" & strDesc & "',"            'Escape the budget value and the amount
-                        Else
-                            strDate = strDate & strDesc + ","            'Escape the budget value and the amount
-                        End If
+                        strDate = strDate & vbNewLine           'Set up for the next line
 
-                        ' "########.00" gives two decimals with no grouping and no leading zero,
-                        ' e.g. 1234.5 becomes "1234.50" and 0.5 becomes ".50".
-                        If IsNumeric(strItemNo) Then                                'Format the amount 
-                            strItemNo = Format(CDbl(strItemNo), "########.00")
-                        End If
-                        strDate = strDate & strItemNo + ","            'Escape the budget value and the amount
-                    End If
+                        objWriter.Write(strDate)
 
 
-                    strDate = strDate & vbNewLine           'Set up for the next line
-
-                    objWriter.Write(strDate)
+                    Next
 
 
-                Next
-
-
-                ' Closing before the prompt flushes the writer and releases the file before
-                ' another program opens it.
-                objWriter.Close()
+                Finally
+                    ' Closing before the prompt flushes the writer and releases the file before
+                    ' another program opens it.
+                    objWriter.Close()
+                End Try
 
                 Dim strExcelInfo As System.Diagnostics.ProcessStartInfo = New System.Diagnostics.ProcessStartInfo          'Ask to open the file just created
                 If MsgBox("Do you want to open the file just created", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -640,7 +643,9 @@ test:
                             YCor += 10
 
                             strPrintLine = Format(dblTotal, "0.00").PadLeft(8)                   'Subtotal line
-                            e.Graphics.DrawString(strPrintLine, New Font("Courier New", 8, FontStyle.Regular), Brushes.Black, 1050 - 60, YCor)
+                            Using fntLine As New Font("Courier New", 8, FontStyle.Regular)
+                                e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, 1050 - 60, YCor)
+                            End Using
                             YCor += 10
                         End If
                     End If
@@ -649,7 +654,9 @@ test:
                     intNoOfLines = 0
 
                     strPrintLine = strGrpName.PadRight(42)                                  'This is the budget group name
-                    e.Graphics.DrawString(strPrintLine, New Font("Courier New", 10, FontStyle.Bold), Brushes.Black, XCor, YCor)
+                    Using fntLine As New Font("Courier New", 10, FontStyle.Bold)
+                        e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, XCor, YCor)
+                    End Using
 
                 Else
                     ' A blank month code makes CInt throw inside the print handler.
@@ -697,7 +704,9 @@ test:
                                 YCor += 10
 
                                 strPrintLine = Format(dblTotal, "0.00").PadLeft(8)                   'Subtotal line
-                                e.Graphics.DrawString(strPrintLine, New Font("Courier New", 8, FontStyle.Regular), Brushes.Black, 1050 - 60, YCor)
+                                Using fntLine As New Font("Courier New", 8, FontStyle.Regular)
+                                    e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, 1050 - 60, YCor)
+                                End Using
                                 YCor += 10
                             End If
                         End If
@@ -707,7 +716,9 @@ test:
 
                         'Displays the month name
                         strPrintLine += strMonthName.PadRight(6) & strHours.PadRight(7) & strAmount                    'Total line for non cheque/PO entries
-                        e.Graphics.DrawString(strPrintLine, New Font("Courier New", 8, FontStyle.Bold), Brushes.Black, XCor, YCor)
+                        Using fntLine As New Font("Courier New", 8, FontStyle.Bold)
+                            e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, XCor, YCor)
+                        End Using
 
                     Else
                         strPrintLine += strMonthName.PadRight(6) & strHours.PadRight(7) & " ".PadRight(11) & strCheckNo.PadRight(6) & strDesc.PadRight(61) & strAmount           'Transaction line
@@ -718,7 +729,9 @@ test:
                             dblTotal += CDbl(strAmount)
                             intNoOfLines += 1
                         End If
-                        e.Graphics.DrawString(strPrintLine, New Font("Courier New", 8, FontStyle.Regular), Brushes.Black, XCor, YCor)
+                        Using fntLine As New Font("Courier New", 8, FontStyle.Regular)
+                            e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, XCor, YCor)
+                        End Using
                     End If
 
                 End If
@@ -735,7 +748,9 @@ test:
                     YCor += 10
 
                     strPrintLine = Format(dblTotal, "0.00").PadLeft(8)                   'Subtotal line
-                    e.Graphics.DrawString(strPrintLine, New Font("Courier New", 8, FontStyle.Regular), Brushes.Black, 1050 - 60, YCor)
+                    Using fntLine As New Font("Courier New", 8, FontStyle.Regular)
+                        e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, 1050 - 60, YCor)
+                    End Using
                     YCor += 10
                 End If
 
@@ -1060,13 +1075,17 @@ test:
                     strLastHeading = strHeading
                     ' The heading line shows the type taken from the first item printed under it.
                     strPrintLine = strHeading.PadRight(40) & strCostNo                                  'This is the budget item heading
-                    e.Graphics.DrawString(strPrintLine, New Font("Courier New", 10, FontStyle.Bold), Brushes.Black, XCor, YCor)
+                    Using fntLine As New Font("Courier New", 10, FontStyle.Bold)
+                        e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, XCor, YCor)
+                    End Using
                     YCor += 14
                 End If
                 ' The item is indented 20 characters and the budget is right-aligned in 10 after a
                 ' 42-character name.
                 strPrintLine = " ".PadRight(20) & strWork.PadRight(42) & Trim(strBudget).PadLeft(10)
-                e.Graphics.DrawString(strPrintLine, New Font("Courier New", 8, FontStyle.Regular), Brushes.Black, XCor, YCor)
+                Using fntLine As New Font("Courier New", 8, FontStyle.Regular)
+                    e.Graphics.DrawString(strPrintLine, fntLine, Brushes.Black, XCor, YCor)
+                End Using
                 YCor += 15
 
                 intPrintRow += 1            'Set up for next row
