@@ -138,8 +138,10 @@ Public Class frmEnterSpendDetails
                         End
                     End If
                     ' Lines of 2 and 9 fields have no unique number; an empty first field lines
-                    ' them up with the 3 and 10 field layouts, as the budget screens read them.
+                    ' them up with the 3 and 10 field layouts, as the budget screens read them. A
+                    ' line of 1 field is a description alone, and gets an empty last field as well.
                     If strArr.Length = 2 Or strArr.Length = 9 Then strArr = Split("," & srLine, ",")
+                    If strArr.Length = 1 Then strArr = Split("," & srLine & ",", ",")
                     ' AddNewRow reads the fields from strArr, split just above, not from its
                     ' argument, so the split must stay before this call.
                     AddNewRow(srLine)

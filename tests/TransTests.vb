@@ -270,13 +270,13 @@ Public Class TransTests
         ' A payment to an item no longer in the budget is looked for past the lines without a number.
         Dim strDir As String = MakeTransBudget("02,06/03,Household,Gone,Old item paid,Spend,75.00,00009")
         WriteEncrypted(Path.Combine(strDir, "Budget.cfg"), {"Budget for Test;0;Pword=;00002", "00001,Household,Heading",
-                       "00002,Rent,Spend,1200,Monthly,0,0,1,12,::::::::::::", "Savings,Heading", "Bonus,Income,100,Monthly,0,0,1,12,::::::::::::"})
+                       "00002,Rent,Spend,1200,Monthly,0,0,1,12,::::::::::::", "Savings,Heading", "Bonus,Income,100,Monthly,0,0,1,12,::::::::::::", "Notes"})
         Using a As New Answerer
             WithBudget(strDir, a, Sub(f)
                                       Using e As New frmEnterSpendDetails("Mar", "08/03 to 14/03")
                                           e.Show()
-                                          Assert.Equal({"Household", "Rent", "Savings", "Bonus"}, Column(e.dgv1, 1))
-                                          Assert.Equal({"", "S", "", "I"}, Column(e.dgv1, 2))
+                                          Assert.Equal({"Household", "Rent", "Savings", "Bonus", "Notes"}, Column(e.dgv1, 1))
+                                          Assert.Equal({"", "S", "", "I", "S"}, Column(e.dgv1, 2))
                                       End Using
                                   End Sub)
             Assert.Empty(a.Unexpected)
