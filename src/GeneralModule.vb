@@ -574,134 +574,136 @@ Module GeneralModule
             Return blnOpenBalanceFound
         End If
         Dim sr As StreamReader = New StreamReader(passTempFileName)
-        srLine = sr.ReadLine()
+        Try
+            srLine = sr.ReadLine()
 
-        If srLine Is Nothing Then
-            MsgBox("Nominated file " & passFileName & " is not in the correct format")
-            sr.Close()
-            File.Delete(passTempFileName)
-            Return blnOpenBalanceFound
-        End If
-        strGroup = ""
-        strValPassword = ""
-        Dim intComma As Integer = 0
-        intComma = InStr(srLine, ":::")
-        If intComma = 0 Then
-            strArr = Split(srLine, ";")
-            If strArr.Length > 1 Then
-                strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
-                strOBalance = strArr(1)
-                If strArr.Length < 3 OrElse strArr(2) = "Pword=" Then strValPassword = "" Else strValPassword = Trim(Mid(strArr(2), 7, Len(strArr(2)) - 6))
-            End If
-        Else
-            strCustomer = Mid(srLine, 12, intComma - 12)
-            strOBalance = Trim(Mid(srLine, intComma + 3, 10))
-            strValPassword = ""
-        End If
-        If strValPassword <> "" Then
-            If strValPassword <> strCurrentPassword Then
-                MsgBox("Nominated file " & passFileName & " has a password mismatch and is ignorerd")
+            If srLine Is Nothing Then
+                MsgBox("Nominated file " & passFileName & " is not in the correct format")
                 sr.Close()
                 File.Delete(passTempFileName)
                 Return blnOpenBalanceFound
             End If
-        End If
-
-        If strOBalance = "" Then
-            intOBalance = 0
-        ElseIf IsNumeric(strOBalance) Then
-            intOBalance = CInt(strOBalance)
-        Else
-            intOBalance = 0
-        End If
-
-        srLine = sr.ReadLine()
-        Do Until srLine = Nothing
-            ' data added so make a child record
-            strArr = Split(srLine, ",")
-            If Not (strArr.Length = 3 Or strArr.Length = 10 Or strArr.Length = 2 Or strArr.Length = 9) Then
-                MsgBox("Error in input file. Clear and start again")
-                sr.Close()
-                File.Delete(passTempFileName)
-                End
+            strGroup = ""
+            strValPassword = ""
+            Dim intComma As Integer = 0
+            intComma = InStr(srLine, ":::")
+            If intComma = 0 Then
+                strArr = Split(srLine, ";")
+                If strArr.Length > 1 Then
+                    strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
+                    strOBalance = strArr(1)
+                    If strArr.Length < 3 OrElse strArr(2) = "Pword=" Then strValPassword = "" Else strValPassword = Trim(Mid(strArr(2), 7, Len(strArr(2)) - 6))
+                End If
+            Else
+                strCustomer = Mid(srLine, 12, intComma - 12)
+                strOBalance = Trim(Mid(srLine, intComma + 3, 10))
+                strValPassword = ""
             End If
-            If strArr.Length = 2 Then
-                srLine = "," & srLine
-            ElseIf strArr.Length = 9 Then
-                srLine = "," & srLine
-            End If
-            strArr = Split(srLine, ",")
-            Dim row As New DataGridViewRow
-            Dim cell As DataGridViewCell = New DataGridViewTextBoxCell()
-            If Len(strArr(0)) = 0 Then cell.Value = "" Else cell.Value = strArr(0)
-            row.Cells.Add(cell)
-            cell = New DataGridViewTextBoxCell()
-            cell.Value = strArr(1)
-            If strArr.Length = 3 Or strArr.Length = 4 Then cell.Style.Font = hdgFont
-            If strArr(2) = "Heading" Then
-                strGroup = strArr(1)
-                If IsDBNull(glbHeadingColor) Then
-                ElseIf glbHeadingColor = 0 Then
-                Else
-                    Dim gr As Color = Color.FromArgb(glbHeadingColor)
-                    cell.Style.BackColor = gr
+            If strValPassword <> "" Then
+                If strValPassword <> strCurrentPassword Then
+                    MsgBox("Nominated file " & passFileName & " has a password mismatch and is ignorerd")
+                    sr.Close()
+                    File.Delete(passTempFileName)
+                    Return blnOpenBalanceFound
                 End If
             End If
-            row.Cells.Add(cell)
-            cell = New DataGridViewTextBoxCell()
-            cell.Value = strArr(2)
-            row.Cells.Add(cell)
-            If strArr.Length = 10 Then
-                cell = New DataGridViewTextBoxCell()
-                cell.Value = FormatCell(strArr(3))
-                row.Cells.Add(cell)
-                cell = New DataGridViewTextBoxCell()
-                cell.Value = strArr(4)
-                row.Cells.Add(cell)
-                cell = New DataGridViewTextBoxCell()
-                cell.Value = strArr(5)
-                row.Cells.Add(cell)
-                cell = New DataGridViewTextBoxCell()
-                cell.Value = strArr(6)
-                row.Cells.Add(cell)
-                cell = New DataGridViewTextBoxCell()
-                cell.Value = strArr(7)
-                row.Cells.Add(cell)
-                cell = New DataGridViewTextBoxCell()
-                cell.Value = strArr(8)
-                row.Cells.Add(cell)
-                cell = New DataGridViewTextBoxCell()
-                cell.Value = strArr(9)
-                row.Cells.Add(cell)
-            End If
-            ' colors
-            If CStr(strArr(2)) = "Income" AndAlso Not IsDBNull(glbIncomeColor) AndAlso glbIncomeColor <> 0 Then
-                Dim gr As Color = Color.FromArgb(glbIncomeColor)
-                row.DefaultCellStyle.BackColor = gr
-            End If
-            passDGV.Rows.Add(row)
 
-            Dim rowv As New DataGridViewRow
-            cell = New DataGridViewTextBoxCell()
-            cell.Value = strArr(0)
-            rowv.Cells.Add(cell)
-            cell = New DataGridViewTextBoxCell()
-            cell.Value = strGroup
-            rowv.Cells.Add(cell)
-            cell = New DataGridViewTextBoxCell()
-            cell.Value = strArr(1)
-            rowv.Cells.Add(cell)
-            Try
-                dgvValids.Rows.Add(rowv)
-            Catch ex As Exception
-            End Try
+            If strOBalance = "" Then
+                intOBalance = 0
+            ElseIf IsNumeric(strOBalance) Then
+                intOBalance = CInt(strOBalance)
+            Else
+                intOBalance = 0
+            End If
 
             srLine = sr.ReadLine()
-        Loop
+            Do Until srLine = Nothing
+                ' data added so make a child record
+                strArr = Split(srLine, ",")
+                If Not (strArr.Length = 3 Or strArr.Length = 10 Or strArr.Length = 2 Or strArr.Length = 9) Then
+                    MsgBox("Error in input file. Clear and start again")
+                    sr.Close()
+                    File.Delete(passTempFileName)
+                    End
+                End If
+                If strArr.Length = 2 Then
+                    srLine = "," & srLine
+                ElseIf strArr.Length = 9 Then
+                    srLine = "," & srLine
+                End If
+                strArr = Split(srLine, ",")
+                Dim row As New DataGridViewRow
+                Dim cell As DataGridViewCell = New DataGridViewTextBoxCell()
+                If Len(strArr(0)) = 0 Then cell.Value = "" Else cell.Value = strArr(0)
+                row.Cells.Add(cell)
+                cell = New DataGridViewTextBoxCell()
+                cell.Value = strArr(1)
+                If strArr.Length = 3 Or strArr.Length = 4 Then cell.Style.Font = hdgFont
+                If strArr(2) = "Heading" Then
+                    strGroup = strArr(1)
+                    If IsDBNull(glbHeadingColor) Then
+                    ElseIf glbHeadingColor = 0 Then
+                    Else
+                        Dim gr As Color = Color.FromArgb(glbHeadingColor)
+                        cell.Style.BackColor = gr
+                    End If
+                End If
+                row.Cells.Add(cell)
+                cell = New DataGridViewTextBoxCell()
+                cell.Value = strArr(2)
+                row.Cells.Add(cell)
+                If strArr.Length = 10 Then
+                    cell = New DataGridViewTextBoxCell()
+                    cell.Value = FormatCell(strArr(3))
+                    row.Cells.Add(cell)
+                    cell = New DataGridViewTextBoxCell()
+                    cell.Value = strArr(4)
+                    row.Cells.Add(cell)
+                    cell = New DataGridViewTextBoxCell()
+                    cell.Value = strArr(5)
+                    row.Cells.Add(cell)
+                    cell = New DataGridViewTextBoxCell()
+                    cell.Value = strArr(6)
+                    row.Cells.Add(cell)
+                    cell = New DataGridViewTextBoxCell()
+                    cell.Value = strArr(7)
+                    row.Cells.Add(cell)
+                    cell = New DataGridViewTextBoxCell()
+                    cell.Value = strArr(8)
+                    row.Cells.Add(cell)
+                    cell = New DataGridViewTextBoxCell()
+                    cell.Value = strArr(9)
+                    row.Cells.Add(cell)
+                End If
+                ' colors
+                If CStr(strArr(2)) = "Income" AndAlso Not IsDBNull(glbIncomeColor) AndAlso glbIncomeColor <> 0 Then
+                    Dim gr As Color = Color.FromArgb(glbIncomeColor)
+                    row.DefaultCellStyle.BackColor = gr
+                End If
+                passDGV.Rows.Add(row)
 
-        sr.Close()
-        sr = Nothing
-        File.Delete(passTempFileName)
+                Dim rowv As New DataGridViewRow
+                cell = New DataGridViewTextBoxCell()
+                cell.Value = strArr(0)
+                rowv.Cells.Add(cell)
+                cell = New DataGridViewTextBoxCell()
+                cell.Value = strGroup
+                rowv.Cells.Add(cell)
+                cell = New DataGridViewTextBoxCell()
+                cell.Value = strArr(1)
+                rowv.Cells.Add(cell)
+                Try
+                    dgvValids.Rows.Add(rowv)
+                Catch ex As Exception
+                End Try
+
+                srLine = sr.ReadLine()
+            Loop
+        Finally
+            sr.Close()
+            sr = Nothing
+            File.Delete(passTempFileName)
+        End Try
         Application.DoEvents()
         passOpeningBalance += intOBalance
         blnOpenBalanceFound = True
