@@ -579,8 +579,6 @@ Module GeneralModule
 
             If srLine Is Nothing Then
                 MsgBox("Nominated file " & passFileName & " is not in the correct format")
-                sr.Close()
-                File.Delete(passTempFileName)
                 Return blnOpenBalanceFound
             End If
             strGroup = ""
@@ -602,8 +600,6 @@ Module GeneralModule
             If strValPassword <> "" Then
                 If strValPassword <> strCurrentPassword Then
                     MsgBox("Nominated file " & passFileName & " has a password mismatch and is ignorerd")
-                    sr.Close()
-                    File.Delete(passTempFileName)
                     Return blnOpenBalanceFound
                 End If
             End If
