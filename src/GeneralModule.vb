@@ -67,9 +67,9 @@ Module GeneralModule
             glbMonthWeeks(intLoopCount, 5) = ""
             glbMonthWeeks(intLoopCount, 6) = ""
         Next
-        Dim dbl As Boolean = False
+        Dim blnLeapYear As Boolean = False
         If CInt(Format(Now, "yyyy")) Mod 4 = 0 Then
-            dbl = True
+            blnLeapYear = True
         End If
         For intLoopCount = 0 To 11
             Select Case glbMonthNamesG(intLoopCount)
@@ -77,7 +77,7 @@ Module GeneralModule
                     strMth = "01" : strEnd = "31"
                 Case "Feb"
                     strMth = "02"
-                    If dbl = True Then
+                    If blnLeapYear = True Then
                         strEnd = "29"
                     Else
                         strEnd = "28"
@@ -97,12 +97,10 @@ Module GeneralModule
             Dim DEnd As Date
             DStart = Date.Parse(Now.Year & "-" & strMth & "-" & "01")
             DEnd = Date.Parse(Now.Year & "-" & strMth & "-" & strEnd)
-            Dim intSTODMonth As String = 0
-            Dim intCurrentDayOfWeek As String = Today.DayOfWeek
-            Dim ddd As Integer = DStart.DayOfWeek
+            Dim intFirstDayOfWeek As Integer = DStart.DayOfWeek
             Dim intExtraDays As Integer = 0
             Dim strStartString As String = ""
-            intExtraDays = 6 - ddd
+            intExtraDays = 6 - intFirstDayOfWeek
             For intDaysCount2 = 0 To 6
                 If DStart.Month <> DEnd.Month Then Exit For
                 Dim dteNextDay As Date = DateAdd(DateInterval.Day, intExtraDays, DStart)
@@ -201,7 +199,7 @@ Module GeneralModule
         End If
     End Function
 
-    Public Sub Save_Settings_Button_Color_Background(Passtype As String, PassColor As Integer)
+    Public Sub Save_Settings_Color_Background(Passtype As String, PassColor As Integer)
         Dim productInfo As String = RegoFunctions.DecodeProductCode(glbProductCode)
         SaveSetting(productInfo, "Color", Passtype, PassColor)
     End Sub
@@ -271,26 +269,26 @@ Module GeneralModule
         End If
     End Function
 
-    Public Sub Save_Settings_ShowZeroes(PassNegative As String)
+    Public Sub Save_Settings_ShowZeroes(PassShowZeroes As String)
         Dim productInfo As String = RegoFunctions.DecodeProductCode(glbProductCode)
-        SaveSetting(productInfo, "ShowZeroes", "Type", PassNegative)
+        SaveSetting(productInfo, "ShowZeroes", "Type", PassShowZeroes)
     End Sub
 
-    Public Sub Save_Settings_ShowCommas(PassNegative As String)
+    Public Sub Save_Settings_ShowCommas(PassShowCommas As String)
         Dim productInfo As String = RegoFunctions.DecodeProductCode(glbProductCode)
-        SaveSetting(productInfo, "ShowCommas", "Type", PassNegative)
+        SaveSetting(productInfo, "ShowCommas", "Type", PassShowCommas)
     End Sub
 
-    Public Sub Save_Settings_AllowPaymentsAndIncome(PassNegative As String)
+    Public Sub Save_Settings_AllowPaymentsAndIncome(PassAllowPaymentsAndIncome As String)
         Dim productInfo As String = RegoFunctions.DecodeProductCode(glbProductCode)
-        SaveSetting(productInfo, "AllowPaymentsAndIncome", "Type", PassNegative)
+        SaveSetting(productInfo, "AllowPaymentsAndIncome", "Type", PassAllowPaymentsAndIncome)
     End Sub
 
     Public Function Get_Settings_ShowZeroes() As Boolean
-        Dim passNegative As String = Trim(GetSetting(RegoFunctions.DecodeProductCode(glbProductCode), "ShowZeroes", "Type", "*"))
-        If passNegative = "*" Then
+        Dim passShowZeroes As String = Trim(GetSetting(RegoFunctions.DecodeProductCode(glbProductCode), "ShowZeroes", "Type", "*"))
+        If passShowZeroes = "*" Then
             Return False
-        ElseIf passNegative = "Yes" Then
+        ElseIf passShowZeroes = "Yes" Then
             Return True
         Else
             Return False
@@ -309,10 +307,10 @@ Module GeneralModule
     End Function
 
     Public Function Get_Settings_AllowPaymentsAndIncome() As Boolean
-        Dim passNegative As String = Trim(GetSetting(RegoFunctions.DecodeProductCode(glbProductCode), "AllowPaymentsAndIncome", "Type", "*"))
-        If passNegative = "*" Then
+        Dim passAllowPaymentsAndIncome As String = Trim(GetSetting(RegoFunctions.DecodeProductCode(glbProductCode), "AllowPaymentsAndIncome", "Type", "*"))
+        If passAllowPaymentsAndIncome = "*" Then
             Return True
-        ElseIf passNegative = "Yes" Then
+        ElseIf passAllowPaymentsAndIncome = "Yes" Then
             Return True
         Else
             Return False
@@ -519,8 +517,8 @@ Module GeneralModule
                 outFile.Close()
             End Using
             Return True
-        Catch Uca_err As Exception
-            MsgBox("File encryption failure. Error = " & Uca_err.Message)
+        Catch ex As Exception
+            MsgBox("File encryption failure. Error = " & ex.Message)
             Return False
         End Try
     End Function
@@ -541,8 +539,8 @@ Module GeneralModule
                 End Using
             End Using
             Return True
-        Catch Uca_err As Exception
-            MsgBox("File decryption failure. Error = " & Uca_err.Message)
+        Catch ex As Exception
+            MsgBox("File decryption failure. Error = " & ex.Message)
             Return False
         End Try
     End Function
@@ -583,9 +581,9 @@ Module GeneralModule
             End If
             strGroup = ""
             strValPassword = ""
-            Dim intComma As Integer = 0
-            intComma = InStr(srLine, ":::")
-            If intComma = 0 Then
+            Dim intSeparatorPos As Integer = 0
+            intSeparatorPos = InStr(srLine, ":::")
+            If intSeparatorPos = 0 Then
                 strArr = Split(srLine, ";")
                 If strArr.Length > 1 Then
                     strCustomer = Trim(Mid(strArr(0), 12, Len(strArr(0)) - 11))
@@ -593,8 +591,8 @@ Module GeneralModule
                     If strArr.Length < 3 OrElse strArr(2) = "Pword=" Then strValPassword = "" Else strValPassword = Trim(Mid(strArr(2), 7, Len(strArr(2)) - 6))
                 End If
             Else
-                strCustomer = Mid(srLine, 12, intComma - 12)
-                strOBalance = Trim(Mid(srLine, intComma + 3, 10))
+                strCustomer = Mid(srLine, 12, intSeparatorPos - 12)
+                strOBalance = Trim(Mid(srLine, intSeparatorPos + 3, 10))
                 strValPassword = ""
             End If
             If strValPassword <> "" Then
@@ -672,7 +670,7 @@ Module GeneralModule
                     row.Cells.Add(cell)
                 End If
                 ' colors
-                If CStr(strArr(2)) = "Income" AndAlso Not IsDBNull(glbIncomeColor) AndAlso glbIncomeColor <> 0 Then
+                If strArr(2) = "Income" AndAlso Not IsDBNull(glbIncomeColor) AndAlso glbIncomeColor <> 0 Then
                     Dim gr As Color = Color.FromArgb(glbIncomeColor)
                     row.DefaultCellStyle.BackColor = gr
                 End If

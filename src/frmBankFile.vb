@@ -102,7 +102,7 @@ Public Class frmBankFile
 
     Private Sub btnAccept_Click(sender As Object, e As EventArgs) Handles btnAccept.Click
         Dim strError As String = ""
-        Dim strDate As DateTime
+        Dim dteParsed As DateTime
         Dim resultdate() As String
         Dim count As Integer = 0
         Dim a As Integer = 0
@@ -174,7 +174,7 @@ Public Class frmBankFile
                 ' year, so "5/3/2017" is rejected.
                 If Not Date.TryParseExact(dgvBank(CInt(txtDateCol.Text) - 1, count).Value, glbDateCSVFormat, _
                        System.Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, _
-                        strDate) Then
+                        dteParsed) Then
                     strError = strError & "Column for date contains an invalid date" & vbNewLine
                 End If
             Else

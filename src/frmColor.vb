@@ -34,23 +34,23 @@ Public Class frmColor
         ' left untouched keep their stored value. An ARGB of 0 (transparent black) therefore can
         ' never be saved.
         If txtButtonBG.Tag <> 0 Then
-            Save_Settings_Button_Color_Background("Button", CInt(txtButtonBG.Tag))
+            Save_Settings_Color_Background("Button", CInt(txtButtonBG.Tag))
             glbButtonColor = CInt(txtButtonBG.Tag)
         End If
         If txtScreenBG.Tag <> 0 Then
-            Save_Settings_Button_Color_Background("Screen", CInt(txtScreenBG.Tag))
+            Save_Settings_Color_Background("Screen", CInt(txtScreenBG.Tag))
             glbScreenColor = CInt(txtScreenBG.Tag)
         End If
         If txtLabelBG.Tag <> 0 Then
-            Save_Settings_Button_Color_Background("Label", CInt(txtLabelBG.Tag))
+            Save_Settings_Color_Background("Label", CInt(txtLabelBG.Tag))
             glbLabelColor = CInt(txtLabelBG.Tag)
         End If
         If txtIncomeBG.Tag <> 0 Then
-            Save_Settings_Button_Color_Background("Income", CInt(txtIncomeBG.Tag))
+            Save_Settings_Color_Background("Income", CInt(txtIncomeBG.Tag))
             glbIncomeColor = CInt(txtIncomeBG.Tag)
         End If
         If txtHeadingBG.Tag <> 0 Then
-            Save_Settings_Button_Color_Background("Heading", CInt(txtHeadingBG.Tag))
+            Save_Settings_Color_Background("Heading", CInt(txtHeadingBG.Tag))
             glbHeadingColor = CInt(txtHeadingBG.Tag)
         End If
         Me.Close()

@@ -85,7 +85,7 @@ Public Class ItemsSettingsTests
             f.Close()
             f = NewItems(a)
             Assert.Equal(clr.ToArgb, f.BackColor.ToArgb)
-            Save_Settings_Button_Color_Background("Screen", 0)
+            Save_Settings_Color_Background("Screen", 0)
             glbScreenColor = 0
             Assert.Empty(a.Unexpected)
             f.Close()
