@@ -28,7 +28,7 @@ Public Class frmEnterSpendDetails
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Dim intZX As Integer = 0
+        Dim intMonth As Integer = 0
 
         ' Comparing a String with Nothing is also true for "", so an empty month is treated as
         ' absent.
@@ -37,9 +37,9 @@ Public Class frmEnterSpendDetails
             strPassMonthNo = "  "
         Else
             passMonth = _PassMonth
-            For intZX = 0 To 11
-                If LCase(passMonth) = LCase(glbMonthNamesG(intZX)) Then
-                    strPassMonthNo = Format(intZX, "00")
+            For intMonth = 0 To 11
+                If LCase(passMonth) = LCase(glbMonthNamesG(intMonth)) Then
+                    strPassMonthNo = Format(intMonth, "00")
                     Exit For
                 End If
                 ' Reset on each miss. A match exits before this line, so only a name not in
@@ -286,7 +286,7 @@ Public Class frmEnterSpendDetails
         Dim strValue As String = ""
         Dim strDesc As String = ""
         Dim dr As DataGridViewRow
-        Dim strBudgetItem As String = ""
+        Dim strDate As String = ""
         If Len(Trim(txtBudgetItem.Text)) = 0 Then
             strErrMess = "No Budget item has been selected" & vbCrLf
         End If
@@ -328,7 +328,7 @@ Public Class frmEnterSpendDetails
                 End If
                 ' The first five characters of the bank-file date become the Date column, so the
                 ' displayed date format must start with day and month as dd/MM.
-                strBudgetItem = Mid(CStr(dr.Cells(0).Value), 1, 5)
+                strDate = Mid(CStr(dr.Cells(0).Value), 1, 5)
 
                 Try
                     ' Same 11-character padding as Load_DGV2. A value that cannot be converted is
@@ -340,7 +340,7 @@ Public Class frmEnterSpendDetails
 
                 End Try
 
-                dgv2.Rows.Add(passMonth, strBudgetItem, txtBudgetItem.Text, strDesc, txtType.Text, strValue, _
+                dgv2.Rows.Add(passMonth, strDate, txtBudgetItem.Text, strDesc, txtType.Text, strValue, _
                         txtUniqueNo.Text)
                 ' Used rows are taken out of the bank grid so they cannot be entered twice.
                 dgv3.Rows.Remove(dr)

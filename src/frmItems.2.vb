@@ -170,7 +170,7 @@ Partial Public Class frmItems
     ''' </summary>
     Private Sub LoadFile(ByVal passFileName As String)
 
-        Dim strWorkPeriod As String = ""
+        Dim strCurrentHeading As String = ""
         Dim strFolder As String = ""
         Dim Arr() As String
         Dim intPathLoop As Integer
@@ -302,10 +302,10 @@ Partial Public Class frmItems
                         NewCell.Style.Font = hdgFont
                     End If
 
-                    ' strWorkPeriod keeps the last heading seen, and each later row is recorded under
+                    ' strCurrentHeading keeps the last heading seen, and each later row is recorded under
                     ' it in dgvValids.
                     If strArr(2) = "Heading" Then
-                        strWorkPeriod = strArr(1)
+                        strCurrentHeading = strArr(1)
                         Dim passColor As Color
                         If Not IsDBNull(glbHeadingColor) Then
                             If glbHeadingColor <> 0 Then
@@ -375,7 +375,7 @@ Partial Public Class frmItems
                     NewCell.Value = strArr(0)           ' Type
                     NewRecord.Cells.Add(NewCell)
                     NewCell = New DataGridViewTextBoxCell
-                    NewCell.Value = strWorkPeriod       ' Current Heading
+                    NewCell.Value = strCurrentHeading       ' Current Heading
                     NewRecord.Cells.Add(NewCell)
                     NewCell = New DataGridViewTextBoxCell
                     NewCell.Value = strArr(1)           ' Description

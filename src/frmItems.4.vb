@@ -122,15 +122,15 @@ Partial Public Class frmItems
       End If
 
       Dim strHeading As String = ""
-      Dim strDesc As String = ""
+      Dim strUniqueNo As String = ""
 
       'Give each entry without a unique code the next available code
       For intC = 0 To dgv1.Rows.Count - 1
          ' Codes are handed out before the first line is written, so the count stored in that line
          ' is the highest code issued. For example, if glbUniqueNo is 41, the first blank or
          ' "00000" row gets "00042" and the count becomes 42.
-         strDesc = dgv1.Item(0, intC).Value
-         If Len(Trim(strDesc)) = 0 Or strDesc = "00000" Then
+         strUniqueNo = dgv1.Item(0, intC).Value
+         If Len(Trim(strUniqueNo)) = 0 Or strUniqueNo = "00000" Then
             GeneralModule.glbUniqueNo += 1
             dgv1.Item(0, intC).Value = Format(glbUniqueNo, "00000")
          End If

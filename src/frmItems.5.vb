@@ -325,11 +325,11 @@ Partial Public Class frmItems
 
     Private Sub btnIncreaseAllByOK_Click(sender As Object, e As EventArgs) Handles btnIncreaseAllByOK.Click
         Dim intCount As Integer = 0
-        Dim dblPercent As Double = 0
-        Dim strType As String()
+        Dim dblAmount As Double = 0
+        Dim strMonthAmounts As String()
         Dim strDetail As String
         Dim blnResult As Boolean = False
-        Dim strType2 As String = ""
+        Dim strRowType As String = ""
 
 
         ' A blank percentage changes nothing. The Leave handler clears non-numeric text, so CDbl
@@ -341,14 +341,14 @@ Partial Public Class frmItems
                 blnResult = False
                 ' Column 2 holds the row type, column 3 the amount and column 9 the
                 ' colon-separated monthly detail.
-                strType2 = Trim(CStr(dgv1.Item(2, intCount).Value))
+                strRowType = Trim(CStr(dgv1.Item(2, intCount).Value))
                 ' Heading rows are never changed. Any other row is changed when its type box is
                 ' ticked, or when it is selected and the selection box is ticked.
-                If strType2 <> "Heading" Then
-                    If strType2 = "Spend" And chkIncSpend.Checked Then
+                If strRowType <> "Heading" Then
+                    If strRowType = "Spend" And chkIncSpend.Checked Then
                         blnResult = True
                     End If
-                    If strType2 = "Income" And chkIncIncome.Checked Then
+                    If strRowType = "Income" And chkIncIncome.Checked Then
                         blnResult = True
                     End If
                     If chkIncSel.Checked And dgv1.Rows(intCount).Selected Then
@@ -359,32 +359,32 @@ Partial Public Class frmItems
                         blnSaveItems = True
                         'Updating Item
                         If Len(Trim(CStr(dgv1.Item(3, intCount).Value))) > 0 Then
-                            dblPercent = CDbl(Trim(CStr(dgv1.Item(3, intCount).Value)))
+                            dblAmount = CDbl(Trim(CStr(dgv1.Item(3, intCount).Value)))
                             ' Example: 47 raised by 10 percent gives 47 + 4.7 = 51.7. With
                             ' rounding ticked, CInt makes that 52.
-                            dblPercent = dblPercent + ((dblPercent * dblIncrease) / 100)
+                            dblAmount = dblAmount + ((dblAmount * dblIncrease) / 100)
                             If chkIncreaseAllBy.Checked Then
-                                dblPercent = CInt(dblPercent)
+                                dblAmount = CInt(dblAmount)
                             End If
 
-                            dgv1.Item(3, intCount).Value = FormatCell(dblPercent.ToString)
+                            dgv1.Item(3, intCount).Value = FormatCell(dblAmount.ToString)
                         End If
                         'updating Detail
-                        strType = Split(CStr(dgv1.Item(9, intCount).Value), ":")
+                        strMonthAmounts = Split(CStr(dgv1.Item(9, intCount).Value), ":")
                         ' Column 9 must split into at least twelve parts, one per month. Fewer
                         ' parts raise an index exception here.
-                        strDetail = IncreaseCellBy(strType(0), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(1), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(2), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(3), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(4), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(5), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(6), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(7), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(8), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(9), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(10), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
-                        strDetail = strDetail & IncreaseCellBy(strType(11), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = IncreaseCellBy(strMonthAmounts(0), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(1), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(2), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(3), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(4), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(5), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(6), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(7), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(8), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(9), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(10), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
+                        strDetail = strDetail & IncreaseCellBy(strMonthAmounts(11), txtIncreaseAllBy.Text, chkIncreaseAllBy.Checked) & ":"
                         ' Each of the twelve parts is written back followed by a colon, so the
                         ' result always ends with one. Splitting it again yields a thirteenth,
                         ' empty part.
