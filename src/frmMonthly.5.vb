@@ -305,9 +305,9 @@ Partial Public Class frmMonthly
 
     Private Sub btnPrintDetail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintDetail.Click
         ' The detail report gets the same grid and opens modally.
-        Dim frmMonthName As frmReportDetail = New frmReportDetail(dgv1, "")
-        frmMonthName.ShowDialog()
-        frmMonthName.Dispose()
+        Dim frmDetail As frmReportDetail = New frmReportDetail(dgv1, "")
+        frmDetail.ShowDialog()
+        frmDetail.Dispose()
 
     End Sub
 

@@ -7,9 +7,9 @@ Partial Public Class frmMonthly
 
     Private Sub btnGraph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGraph.Click
         'get the data into arrays
-        Dim intMonthPlan(12) As Integer
-        Dim intMonthActual(12) As Integer
-        Dim intMthTotOutgoings(12) As Integer
+        Dim intMonthSpend(12) As Integer
+        Dim intMonthIncome(12) As Integer
+        Dim intMonthTotal(12) As Integer
         Dim intProgBalance(12) As Integer
         Dim strMthName(12) As String
 
@@ -19,46 +19,46 @@ Partial Public Class frmMonthly
         Dim intIndexNo As Integer = 0
         ' Non-numeric text counts as 0. CInt rounds halves to even, so "12.5" becomes 12 and
         ' "13.5" becomes 14.
-        If IsNumeric(txtMth1.Text) Then intMonthPlan(0) = CInt(txtMth1.Text) Else intMonthPlan(0) = 0
-        If IsNumeric(txtMth2.Text) Then intMonthPlan(1) = CInt(txtMth2.Text) Else intMonthPlan(1) = 0
-        If IsNumeric(txtMth3.Text) Then intMonthPlan(2) = CInt(txtMth3.Text) Else intMonthPlan(2) = 0
-        If IsNumeric(txtMth4.Text) Then intMonthPlan(3) = CInt(txtMth4.Text) Else intMonthPlan(3) = 0
-        If IsNumeric(txtMth5.Text) Then intMonthPlan(4) = CInt(txtMth5.Text) Else intMonthPlan(4) = 0
-        If IsNumeric(txtMth6.Text) Then intMonthPlan(5) = CInt(txtMth6.Text) Else intMonthPlan(5) = 0
-        If IsNumeric(txtMth7.Text) Then intMonthPlan(6) = CInt(txtMth7.Text) Else intMonthPlan(6) = 0
-        If IsNumeric(txtMth8.Text) Then intMonthPlan(7) = CInt(txtMth8.Text) Else intMonthPlan(7) = 0
-        If IsNumeric(txtMth9.Text) Then intMonthPlan(8) = CInt(txtMth9.Text) Else intMonthPlan(8) = 0
-        If IsNumeric(txtMth10.Text) Then intMonthPlan(9) = CInt(txtMth10.Text) Else intMonthPlan(9) = 0
-        If IsNumeric(txtMth11.Text) Then intMonthPlan(10) = CInt(txtMth11.Text) Else intMonthPlan(10) = 0
-        If IsNumeric(txtMth12.Text) Then intMonthPlan(11) = CInt(txtMth12.Text) Else intMonthPlan(11) = 0
+        If IsNumeric(txtMth1.Text) Then intMonthSpend(0) = CInt(txtMth1.Text) Else intMonthSpend(0) = 0
+        If IsNumeric(txtMth2.Text) Then intMonthSpend(1) = CInt(txtMth2.Text) Else intMonthSpend(1) = 0
+        If IsNumeric(txtMth3.Text) Then intMonthSpend(2) = CInt(txtMth3.Text) Else intMonthSpend(2) = 0
+        If IsNumeric(txtMth4.Text) Then intMonthSpend(3) = CInt(txtMth4.Text) Else intMonthSpend(3) = 0
+        If IsNumeric(txtMth5.Text) Then intMonthSpend(4) = CInt(txtMth5.Text) Else intMonthSpend(4) = 0
+        If IsNumeric(txtMth6.Text) Then intMonthSpend(5) = CInt(txtMth6.Text) Else intMonthSpend(5) = 0
+        If IsNumeric(txtMth7.Text) Then intMonthSpend(6) = CInt(txtMth7.Text) Else intMonthSpend(6) = 0
+        If IsNumeric(txtMth8.Text) Then intMonthSpend(7) = CInt(txtMth8.Text) Else intMonthSpend(7) = 0
+        If IsNumeric(txtMth9.Text) Then intMonthSpend(8) = CInt(txtMth9.Text) Else intMonthSpend(8) = 0
+        If IsNumeric(txtMth10.Text) Then intMonthSpend(9) = CInt(txtMth10.Text) Else intMonthSpend(9) = 0
+        If IsNumeric(txtMth11.Text) Then intMonthSpend(10) = CInt(txtMth11.Text) Else intMonthSpend(10) = 0
+        If IsNumeric(txtMth12.Text) Then intMonthSpend(11) = CInt(txtMth12.Text) Else intMonthSpend(11) = 0
 
         ' The txtIMth boxes hold the income totals, which are passed to the chart as the second
         ' series.
-        If IsNumeric(txtIMth1.Text) Then intMonthActual(0) = CInt(txtIMth1.Text) Else intMonthActual(0) = 0
-        If IsNumeric(txtIMth2.Text) Then intMonthActual(1) = CInt(txtIMth2.Text) Else intMonthActual(1) = 0
-        If IsNumeric(txtIMth3.Text) Then intMonthActual(2) = CInt(txtIMth3.Text) Else intMonthActual(2) = 0
-        If IsNumeric(txtIMth4.Text) Then intMonthActual(3) = CInt(txtIMth4.Text) Else intMonthActual(3) = 0
-        If IsNumeric(txtIMth5.Text) Then intMonthActual(4) = CInt(txtIMth5.Text) Else intMonthActual(4) = 0
-        If IsNumeric(txtIMth6.Text) Then intMonthActual(5) = CInt(txtIMth6.Text) Else intMonthActual(5) = 0
-        If IsNumeric(txtIMth7.Text) Then intMonthActual(6) = CInt(txtIMth7.Text) Else intMonthActual(6) = 0
-        If IsNumeric(txtIMth8.Text) Then intMonthActual(7) = CInt(txtIMth8.Text) Else intMonthActual(7) = 0
-        If IsNumeric(txtIMth9.Text) Then intMonthActual(8) = CInt(txtIMth9.Text) Else intMonthActual(8) = 0
-        If IsNumeric(txtIMth10.Text) Then intMonthActual(9) = CInt(txtIMth10.Text) Else intMonthActual(9) = 0
-        If IsNumeric(txtIMth11.Text) Then intMonthActual(10) = CInt(txtIMth11.Text) Else intMonthActual(10) = 0
-        If IsNumeric(txtIMth12.Text) Then intMonthActual(11) = CInt(txtIMth12.Text) Else intMonthActual(11) = 0
+        If IsNumeric(txtIMth1.Text) Then intMonthIncome(0) = CInt(txtIMth1.Text) Else intMonthIncome(0) = 0
+        If IsNumeric(txtIMth2.Text) Then intMonthIncome(1) = CInt(txtIMth2.Text) Else intMonthIncome(1) = 0
+        If IsNumeric(txtIMth3.Text) Then intMonthIncome(2) = CInt(txtIMth3.Text) Else intMonthIncome(2) = 0
+        If IsNumeric(txtIMth4.Text) Then intMonthIncome(3) = CInt(txtIMth4.Text) Else intMonthIncome(3) = 0
+        If IsNumeric(txtIMth5.Text) Then intMonthIncome(4) = CInt(txtIMth5.Text) Else intMonthIncome(4) = 0
+        If IsNumeric(txtIMth6.Text) Then intMonthIncome(5) = CInt(txtIMth6.Text) Else intMonthIncome(5) = 0
+        If IsNumeric(txtIMth7.Text) Then intMonthIncome(6) = CInt(txtIMth7.Text) Else intMonthIncome(6) = 0
+        If IsNumeric(txtIMth8.Text) Then intMonthIncome(7) = CInt(txtIMth8.Text) Else intMonthIncome(7) = 0
+        If IsNumeric(txtIMth9.Text) Then intMonthIncome(8) = CInt(txtIMth9.Text) Else intMonthIncome(8) = 0
+        If IsNumeric(txtIMth10.Text) Then intMonthIncome(9) = CInt(txtIMth10.Text) Else intMonthIncome(9) = 0
+        If IsNumeric(txtIMth11.Text) Then intMonthIncome(10) = CInt(txtIMth11.Text) Else intMonthIncome(10) = 0
+        If IsNumeric(txtIMth12.Text) Then intMonthIncome(11) = CInt(txtIMth12.Text) Else intMonthIncome(11) = 0
 
-        If IsNumeric(txtTMth1.Text) Then intMthTotOutgoings(0) = CInt(txtTMth1.Text) Else intMthTotOutgoings(0) = 0
-        If IsNumeric(txtTMth2.Text) Then intMthTotOutgoings(1) = CInt(txtTMth2.Text) Else intMthTotOutgoings(1) = 0
-        If IsNumeric(txtTMth3.Text) Then intMthTotOutgoings(2) = CInt(txtTMth3.Text) Else intMthTotOutgoings(2) = 0
-        If IsNumeric(txtTMth4.Text) Then intMthTotOutgoings(3) = CInt(txtTMth4.Text) Else intMthTotOutgoings(3) = 0
-        If IsNumeric(txtTMth5.Text) Then intMthTotOutgoings(4) = CInt(txtTMth5.Text) Else intMthTotOutgoings(4) = 0
-        If IsNumeric(txtTMth6.Text) Then intMthTotOutgoings(5) = CInt(txtTMth6.Text) Else intMthTotOutgoings(5) = 0
-        If IsNumeric(txtTMth7.Text) Then intMthTotOutgoings(6) = CInt(txtTMth7.Text) Else intMthTotOutgoings(6) = 0
-        If IsNumeric(txtTMth8.Text) Then intMthTotOutgoings(7) = CInt(txtTMth8.Text) Else intMthTotOutgoings(7) = 0
-        If IsNumeric(txtTMth9.Text) Then intMthTotOutgoings(8) = CInt(txtTMth9.Text) Else intMthTotOutgoings(8) = 0
-        If IsNumeric(txtTMth10.Text) Then intMthTotOutgoings(9) = CInt(txtTMth10.Text) Else intMthTotOutgoings(9) = 0
-        If IsNumeric(txtTMth11.Text) Then intMthTotOutgoings(10) = CInt(txtTMth11.Text) Else intMthTotOutgoings(10) = 0
-        If IsNumeric(txtTMth12.Text) Then intMthTotOutgoings(11) = CInt(txtTMth12.Text) Else intMthTotOutgoings(11) = 0
+        If IsNumeric(txtTMth1.Text) Then intMonthTotal(0) = CInt(txtTMth1.Text) Else intMonthTotal(0) = 0
+        If IsNumeric(txtTMth2.Text) Then intMonthTotal(1) = CInt(txtTMth2.Text) Else intMonthTotal(1) = 0
+        If IsNumeric(txtTMth3.Text) Then intMonthTotal(2) = CInt(txtTMth3.Text) Else intMonthTotal(2) = 0
+        If IsNumeric(txtTMth4.Text) Then intMonthTotal(3) = CInt(txtTMth4.Text) Else intMonthTotal(3) = 0
+        If IsNumeric(txtTMth5.Text) Then intMonthTotal(4) = CInt(txtTMth5.Text) Else intMonthTotal(4) = 0
+        If IsNumeric(txtTMth6.Text) Then intMonthTotal(5) = CInt(txtTMth6.Text) Else intMonthTotal(5) = 0
+        If IsNumeric(txtTMth7.Text) Then intMonthTotal(6) = CInt(txtTMth7.Text) Else intMonthTotal(6) = 0
+        If IsNumeric(txtTMth8.Text) Then intMonthTotal(7) = CInt(txtTMth8.Text) Else intMonthTotal(7) = 0
+        If IsNumeric(txtTMth9.Text) Then intMonthTotal(8) = CInt(txtTMth9.Text) Else intMonthTotal(8) = 0
+        If IsNumeric(txtTMth10.Text) Then intMonthTotal(9) = CInt(txtTMth10.Text) Else intMonthTotal(9) = 0
+        If IsNumeric(txtTMth11.Text) Then intMonthTotal(10) = CInt(txtTMth11.Text) Else intMonthTotal(10) = 0
+        If IsNumeric(txtTMth12.Text) Then intMonthTotal(11) = CInt(txtTMth12.Text) Else intMonthTotal(11) = 0
 
         ' Balance index 0 is the start balance and indexes 1 to 12 are the month-end balances, so
         ' this array uses all 13 elements. The other arrays use only 0 to 11.
@@ -97,7 +97,7 @@ Partial Public Class frmMonthly
         ' Actual totals are recalculated before the chart form reads the grid.
         Call Calculate_Actual_GLB_Totals()
         'call the chart form passing chart type graph wanted
-        Dim frmGraphsC As frmCallGraphs = New frmCallGraphs(strMthName, intMonthPlan, intMonthActual, intMthTotOutgoings, intProgBalance, "10", dgv1)
+        Dim frmGraphsC As frmCallGraphs = New frmCallGraphs(strMthName, intMonthSpend, intMonthIncome, intMonthTotal, intProgBalance, "10", dgv1)
         ' ShowDialog will make the dialog modal so that code 
         ' execution stops until the dialog is closed or hidden
         frmGraphsC.ShowDialog()
@@ -206,29 +206,27 @@ Partial Public Class frmMonthly
     ' and bringing the same month first twice changes nothing.
     Private Sub dgv1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgv1.CellMouseClick, dgv1.ColumnHeaderMouseClick
         Dim intMth As Integer = 0
-        Dim intNewRow As Integer
+        Dim intNextColumn As Integer
         Dim intRowNo As Integer = 0
         Dim intRowc As Integer = 0
         Dim intcnt As Integer = 0
         Dim intColumnNo As Integer
         Dim dblVar As Double = 0
         Dim strFirstDay As String, strLastDay As String
-        Dim strFInDDMM0 As String
-        Dim strFInDDMM1 As String
+        Dim strMonthName As String
         Dim intCellNo As Integer
-        Dim intPlanMonthTotal As Integer = 0
-        Dim intActualMonthTotal As Integer = 0
-        Dim strF1 As String = ""
+        Dim intSpendMonthTotal As Integer = 0
+        Dim intIncomeMonthTotal As Integer = 0
         Dim dtCStart As Date
         'if the mouse is clicked on an cell with column heading then need to move that column to the first column for display
-        If CBool(e.ColumnIndex > 0) And CBool(e.ColumnIndex < 13) = True And e.Button = Windows.Forms.MouseButtons.Left AndAlso e.RowIndex < 0 Then
+        If e.ColumnIndex > 0 And e.ColumnIndex < 13 And e.Button = Windows.Forms.MouseButtons.Left AndAlso e.RowIndex < 0 Then
 
 
             'need to move the column heading to first after the fixed columns (0-1)
             'displayindex is the "current" display 
 
             intMth = e.ColumnIndex
-            intNewRow = intMth
+            intNextColumn = intMth
             intRowc = 1
             ' Rotates the months so the clicked column shows first after the fixed column 0.
             ' Clicking column 4 puts columns 4 to 12 in slots 1 to 9 and columns 1 to 3 in slots
@@ -241,18 +239,18 @@ Partial Public Class frmMonthly
                 ' have not been placed yet. intRowc carries on into the second loop for the same
                 ' reason. Mono instead sorts a tie with the column already in that slot by Index, so
                 ' a column left behind it goes one slot lower, after the column placed before it.
-                dgv1.Columns.Item(CInt(intNewRow)).DisplayIndex = intRowc
-                If dgv1.Columns.Item(CInt(intNewRow)).DisplayIndex <> intRowc Then dgv1.Columns.Item(CInt(intNewRow)).DisplayIndex = intRowc - 1
-                intNewRow += 1
+                dgv1.Columns.Item(intNextColumn).DisplayIndex = intRowc
+                If dgv1.Columns.Item(intNextColumn).DisplayIndex <> intRowc Then dgv1.Columns.Item(intNextColumn).DisplayIndex = intRowc - 1
+                intNextColumn += 1
                 intRowc = intRowc + 1
                 i1 = i1 - 1
 
             Loop
             i1 = intMth - 1
-            intNewRow = 1
+            intNextColumn = 1
             Do While i1 <> 0
-                dgv1.Columns.Item(CInt(intNewRow)).DisplayIndex = intRowc
-                intNewRow += 1
+                dgv1.Columns.Item(intNextColumn).DisplayIndex = intRowc
+                intNextColumn += 1
                 intRowc += 1
                 i1 = i1 - 1
             Loop
@@ -265,8 +263,8 @@ Partial Public Class frmMonthly
 
             For intcnt = 1 To 12
 
-                intPlanMonthTotal = 0
-                intActualMonthTotal = 0
+                intSpendMonthTotal = 0
+                intIncomeMonthTotal = 0
                 ' Totals are computed per underlying column but written to the text boxes for the
                 ' slot where that column now shows. txtMth1 therefore always holds the first
                 ' displayed month, not the first column.
@@ -274,15 +272,13 @@ Partial Public Class frmMonthly
                 intColumnNo = dgv1.Columns.Item(intcnt).Index
                 For intRowc = 0 To dgv1.RowCount - 1
                     If IsNumeric(dgv1.Item(intColumnNo, intRowc).Value) Then
-                        ' Column 14 holds the row type. Income rows go into intActualMonthTotal
-                        ' and Spend rows into intPlanMonthTotal. Any other type, such as Heading,
+                        ' Column 14 holds the row type. Income rows go into intIncomeMonthTotal
+                        ' and Spend rows into intSpendMonthTotal. Any other type, such as Heading,
                         ' and any non-numeric cell are left out of both.
                         If dgv1.Item(14, intRowc).Value = "Income" Then
-                            intActualMonthTotal = intActualMonthTotal + CInt(dgv1.Item(intColumnNo, intRowc).Value)
+                            intIncomeMonthTotal = intIncomeMonthTotal + CInt(dgv1.Item(intColumnNo, intRowc).Value)
                         ElseIf dgv1.Item(14, intRowc).Value = "Spend" Then
-                            intPlanMonthTotal = intPlanMonthTotal + CInt(dgv1.Item(intColumnNo, intRowc).Value)
-
-                            strF1 = CStr(dgv1.Item(0, intRowc).Value)
+                            intSpendMonthTotal = intSpendMonthTotal + CInt(dgv1.Item(intColumnNo, intRowc).Value)
                         End If
                     End If
 
@@ -292,55 +288,55 @@ Partial Public Class frmMonthly
 
                 Select Case intCellNo
                     Case 1
-                        txtMth1.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth1.Text = FormatCellZero(intActualMonthTotal)
+                        txtMth1.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth1.Text = FormatCellZero(intIncomeMonthTotal)
                         ' The net is a plain sum, so spend must carry its sign. A spend of -300
                         ' and income of 1000 show 700.
-                        txtTMth1.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtTMth1.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 2
-                        txtMth2.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth2.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth2.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth2.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth2.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth2.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 3
-                        txtMth3.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth3.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth3.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth3.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth3.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth3.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 4
-                        txtMth4.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth4.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth4.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth4.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth4.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth4.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 5
-                        txtMth5.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth5.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth5.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth5.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth5.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth5.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 6
-                        txtMth6.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth6.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth6.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth6.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth6.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth6.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 7
-                        txtMth7.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth7.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth7.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth7.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth7.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth7.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 8
-                        txtMth8.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth8.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth8.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth8.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth8.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth8.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 9
-                        txtMth9.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth9.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth9.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth9.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth9.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth9.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 10
-                        txtMth10.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth10.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth10.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth10.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth10.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth10.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 11
-                        txtMth11.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth11.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth11.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth11.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth11.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth11.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                     Case 12
-                        txtMth12.Text = FormatCellZero(intPlanMonthTotal)
-                        txtIMth12.Text = FormatCellZero(intActualMonthTotal)
-                        txtTMth12.Text = FormatCellZero(intPlanMonthTotal + intActualMonthTotal)
+                        txtMth12.Text = FormatCellZero(intSpendMonthTotal)
+                        txtIMth12.Text = FormatCellZero(intIncomeMonthTotal)
+                        txtTMth12.Text = FormatCellZero(intSpendMonthTotal + intIncomeMonthTotal)
                 End Select
             Next intcnt
             ' Month-end balances are recalculated after all twelve total boxes are set, because
@@ -350,8 +346,8 @@ Partial Public Class frmMonthly
         If blnAllowPaymentsAndIncome = True Then
             ' A right click on a month cell in a data row shows the budget and actual figures for
             ' that item. It works only while payments and income are allowed.
-            If CBool(e.ColumnIndex > 0) And CBool(e.ColumnIndex < 13) = True And e.Button = Windows.Forms.MouseButtons.Right AndAlso e.RowIndex > -1 Then
-                Dim intActualT As Integer = 0
+            If e.ColumnIndex > 0 And e.ColumnIndex < 13 And e.Button = Windows.Forms.MouseButtons.Right AndAlso e.RowIndex > -1 Then
+                Dim intBudgetValue As Integer = 0
                 If Not IsNothing(dgv1.Item(0, e.RowIndex).Value) Then
                     dtCStart = Now
                     ' The month name is the clicked column's header, and the year is always the
@@ -364,28 +360,27 @@ Partial Public Class frmMonthly
                     dtCStart = dtCStart.AddDays(-1)
                     strLastDay = dtCStart.ToString("dd/MM")
                     strFirstDay = CDate(strFirstDay).ToString("dd/MM")
-                    Dim strFInDDMM As String = strFirstDay & " to " & strLastDay
+                    Dim strDateRange As String = strFirstDay & " to " & strLastDay
 
                     'create the start and end date for the week and any actuals input for that week
-                    strFInDDMM0 = dgv1.Columns.Item(e.ColumnIndex).HeaderText
+                    strMonthName = dgv1.Columns.Item(e.ColumnIndex).HeaderText
                     ' This turns the column number into the zero-based month that FindActual
-                    ' expects: column 3 gives "03" and then "2".
-                    strFInDDMM1 = Format(e.ColumnIndex, "00")
-                    dblVar = FindActual(CStr(CDbl(strFInDDMM1) - 1), dgv1.Item(0, e.RowIndex).Value)
+                    ' expects: column 3 gives "2".
+                    dblVar = FindActual(CStr(e.ColumnIndex - 1), dgv1.Item(0, e.RowIndex).Value)
                     'if the actual is -ve need to convert to +
                     If IsNumeric(dgv1.Item(e.ColumnIndex, e.RowIndex).Value) Then
                         ' The actual is shown positive, like the budget value below.
                         If dblVar < 0 Then dblVar = dblVar * -1
                     End If
                     If IsNumeric(dgv1.Item(e.ColumnIndex, e.RowIndex).Value) Then
-                        intActualT = dgv1.Item(e.ColumnIndex, e.RowIndex).Value
-                        If CInt(dgv1.Item(e.ColumnIndex, e.RowIndex).Value) < 0 Then intActualT = intActualT * -1
+                        intBudgetValue = dgv1.Item(e.ColumnIndex, e.RowIndex).Value
+                        If CInt(dgv1.Item(e.ColumnIndex, e.RowIndex).Value) < 0 Then intBudgetValue = intBudgetValue * -1
 
                     End If
                     If MsgBox("Budget Item = " & dgv1.Item(0, e.RowIndex).Value & vbNewLine & _
-                    "Budget Value = " & intActualT.ToString & vbNewLine & _
+                    "Budget Value = " & intBudgetValue.ToString & vbNewLine & _
                     "Actual value entered = " & dblVar.ToString & vbNewLine & "Do you want to get more detail?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                        Dim frmSpend As New frmEnterSpendDetails(strFInDDMM0, strFInDDMM, CStr(dgv1.Item(0, e.RowIndex).Value))
+                        Dim frmSpend As New frmEnterSpendDetails(strMonthName, strDateRange, CStr(dgv1.Item(0, e.RowIndex).Value))
                         frmSpend.ShowDialog()
                         For intRowNo = 0 To dgv1.RowCount - 1
                             ' Heading rows are skipped. Here any non-zero actual colours the cell,

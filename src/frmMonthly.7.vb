@@ -67,7 +67,7 @@ Partial Public Class frmMonthly
                             strNewCellValue = ""
                             ' The cell is rewritten only after the totals have used intNewValue,
                             ' so the formatted text never feeds the arithmetic.
-                            dgv1(e.ColumnIndex, e.RowIndex).Value = FormatCellZero(intNewValue.ToString)
+                            dgv1(e.ColumnIndex, e.RowIndex).Value = FormatCellZero(intNewValue)
                             ' Set only when an accepted amount has been stored.
                             blnChangedFigures = True         'now enable to save data to begin with
                         Else        'if datagrid entry is not numeric or blank
