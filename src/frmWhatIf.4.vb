@@ -153,7 +153,7 @@ Partial Public Class frmWhatIf
                         strOldCellValue = ""
                         strNewCellValue = ""
 
-                        dgv1(e.ColumnIndex, e.RowIndex).Value = FormatCellZero(CInt(intNewValue.ToString))
+                        dgv1(e.ColumnIndex, e.RowIndex).Value = FormatCellZero(intNewValue)
 
                         blnChangedFigures = True
 
@@ -187,7 +187,6 @@ Partial Public Class frmWhatIf
     ''' </summary>
     Private Sub CalcCrossTotals(ByVal passRowIndex As Integer, ByVal passOldValue As String, ByVal passNewValue As Integer)
 
-        Dim intChange As Integer = 0
         Dim intOldValue As Integer = 0
         Dim intNewValue As Integer = 0
         Dim intTotalValue As Integer = 0
@@ -679,7 +678,7 @@ Partial Public Class frmWhatIf
 
             ' Later years were projected from older figures, so they are emptied to be rebuilt one
             ' step at a time.
-            ClearGridTo50(CInt(txtCurrentYear.Text) + 1)
+            ClearYearsFrom(CInt(txtCurrentYear.Text) + 1)
 
             txtGoToYear.Text = "0"
 
@@ -746,7 +745,7 @@ Partial Public Class frmWhatIf
 
                 CopyDGVToAnother(dgv1, EntryIntoCurrentYear)
 
-                ClearGridTo50(CInt(txtCurrentYear.Text) + 1)
+                ClearYearsFrom(CInt(txtCurrentYear.Text) + 1)
 
                 txtGoToYear.Text = "0"
 
@@ -759,17 +758,17 @@ Partial Public Class frmWhatIf
 
     End Sub
 
-    Private Sub ClearGridTo50(ByVal passStart As Integer)
+    Private Sub ClearYearsFrom(ByVal passStart As Integer)
 
-        Dim intRow As Integer = 0
+        Dim intYear As Integer = 0
 
         Try
 
             ' Index 31 is the top of both arrays. Any error ends the clearing with no message.
-            For intRow = passStart To 31
-                SingleYear(intRow).Rows.Clear()
-                SingleYear(intRow).Columns.Clear()
-                intProgBal(intRow) = 0
+            For intYear = passStart To 31
+                SingleYear(intYear).Rows.Clear()
+                SingleYear(intYear).Columns.Clear()
+                intProgBal(intYear) = 0
             Next
 
         Catch ex As Exception

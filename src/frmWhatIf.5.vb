@@ -1,8 +1,6 @@
 Partial Public Class frmWhatIf
     Inherits System.Windows.Forms.Form
 
-    ' End of Declarations.
-
     ''' <summary>
     ''' Does nothing unless the Go To text differs from its value on entry.
     ''' </summary>
@@ -42,7 +40,7 @@ Partial Public Class frmWhatIf
                         End If
                         PBar1.Maximum = BarMax
                         PBar1.Value = 0
-                        ClearGridTo50(intValue + 1)
+                        ClearYearsFrom(intValue + 1)
                         For intCurrentYear = CInt(txtCurrentYear.Text) To CInt(txtGoToYear.Text) - 1
                             ' The year is advanced before recalculating, so each pass builds and
                             ' stores the following year.
