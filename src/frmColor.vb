@@ -64,7 +64,7 @@ Public Class frmColor
         ChangeColor(txtIncomeBG, "B", lblIncome)
     End Sub
 
-    Private Sub txtIncomeBackground_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtIncomeBG.TextChanged
+    Private Sub txtIncomeBG_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtIncomeBG.TextChanged
 
     End Sub
 

@@ -17,11 +17,11 @@ Partial Public Class frmItems
         ' Non-numeric text starts the running total at zero, and CInt rounds decimals, so "12.6"
         ' becomes 13.
         If IsNumeric(txtOpeningBalance.Text) Then intOpeningBalance = CInt(txtOpeningBalance.Text)
-        Dim v As String = frm.ShowDialog()
+        Dim strFileList As String = frm.ShowDialog()
         ' An empty result means nothing was chosen, so the grid and the balance box stay as they
         ' were.
-        If Len(v) <> 0 Then
-            arr = Split(v, "~")
+        If Len(strFileList) <> 0 Then
+            arr = Split(strFileList, "~")
             ' The piece after the last "~" is never appended, so "a~b~" splits into three pieces
             ' and only "a" and "b" are merged.
             Do While intIndex < arr.Length - 1
